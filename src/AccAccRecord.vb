@@ -1,0 +1,276 @@
+Partial Public Class AccAccRecord
+    Inherits System.Windows.Forms.Form
+
+#Region "读取账目列表"
+    ''' <summary>
+    ''' 获取表格数据
+    ''' </summary>
+    ''' <param name="mBlueArrStr">蓝色记录(收入)
+    ''' <param name="QTrem">查询条件
+    ''' <param name="ePage">当前第几页
+    ''' <param name="ePageSize">每页显示多少条 0为系统默认
+    ''' <param name="toViewListView">是否只读取表格用到的数据 0否 - 1是
+    Public Function LoadDataTable(ByRef mRedArrStr As String, ByRef mBlueArrStr As String, Optional ByVal QTrem As String = "", Optional ByVal ePage As Int32 = 0, Optional ByVal ePageSize As Int32 = 0, Optional ByVal toViewListView As Int32 = 0)
+        ' Zero page size means the user's configured page size is used; any other value is taken
+        ' as given.
+        ePageSize = IIf(ePageSize = 0, UserSoftSettings.PageSize, ePageSize)
+        ' The extra condition gets a leading " And " because it is appended after the fixed PassId
+        ' filter in the paged query below; a blank condition adds nothing.
+        QTrem = IIf(SysPublic.IsBlank(QTrem), "", " And " & QTrem)
+        ' These flags decide which columns exist. Each row assignment below is guarded by the same
+        ' condition as its column, because writing to a column that was never added throws.
+        Dim ColEnabled As ShowFldMod.FldAccRowType = UserSoftConfig.Fld.AccRow
+        Dim Dt As New DataTable("Rock")
+        Dim DtR As DataRow
+        With Dt
+            ' Id is the only column that is always present, so the no-data row can rely on it.
+            .Columns.Add("Id", Type.GetType("System.String"))
+            If ColEnabled.mRed = 1 Then
+                .Columns.Add("mRed", Type.GetType("System.String"))
+            End If
+
+            If ColEnabled.mType = 1 Then
+                .Columns.Add("mType", Type.GetType("System.String"))
+            End If
+            If UserSoftFn.OpenUser = 1 Then
+                If ColEnabled.UserID = 1 Then
+                    .Columns.Add("UserID", Type.GetType("System.String"))
+                End If
+                If ColEnabled.UserTitle = 1 Then
+                    .Columns.Add("UserTitle", Type.GetType("System.String"))
+                End If
+            End If
+            If ColEnabled.AccEMoney = 1 Then
+                .Columns.Add("AccEMoney", Type.GetType("System.String"))
+            End If
+
+            If ColEnabled.AccEMoneyHis = 1 Then
+                .Columns.Add("AccEMoneyHis", Type.GetType("System.String"))
+            End If
+
+            If ColEnabled.AccYMoneyHis = 1 Then
+                .Columns.Add("AccYMoneyHis", Type.GetType("System.String"))
+            End If
+
+            If ColEnabled.AccDay = 1 Then
+                .Columns.Add("AccDay", Type.GetType("System.String"))
+            End If
+
+            If ColEnabled.AccTime = 1 Then
+                .Columns.Add("AccTime", Type.GetType("System.String"))
+            End If
+            If ColEnabled.Title = 1 Then
+                .Columns.Add("Title", Type.GetType("System.String"))
+            End If
+            If ColEnabled.Explain = 1 Then
+                .Columns.Add("Explain", Type.GetType("System.String"))
+            End If
+            If ColEnabled.Exp1 = 1 Then
+                .Columns.Add("Exp1", Type.GetType("System.String"))
+            End If
+            If ColEnabled.Exp2 = 1 Then
+                .Columns.Add("Exp2", Type.GetType("System.String"))
+            End If
+            If ColEnabled.Exp3 = 1 Then
+                .Columns.Add("Exp3", Type.GetType("System.String"))
+            End If
+            If ColEnabled.AccBank = 1 Then
+                .Columns.Add("AccBank", Type.GetType("System.String"))
+            End If
+
+            If ColEnabled.bankMoneyHis = 1 Then
+                .Columns.Add("bankMoneyHis", Type.GetType("System.String"))
+            End If
+
+            If ColEnabled.AccpayType = 1 Then
+                .Columns.Add("AccpayType", Type.GetType("System.String"))
+            End If
+            If ColEnabled.AccVoucher = 1 Then
+                .Columns.Add("AccVoucher", Type.GetType("System.String"))
+            End If
+
+            If ColEnabled.AccMemoSNo = 1 Then
+                .Columns.Add("AccMemoSNo", Type.GetType("System.String"))
+            End If
+            ' Some columns need a feature switch and the user's column flag both set, and the row
+            ' fill repeats the same combined test.
+            If UserSoftFn.OpenCourse = 1 And ColEnabled.AccCue = 1 Then
+                .Columns.Add("AccCue", Type.GetType("System.String"))
+            End If
+            If ColEnabled.AccSubject = 1 Then
+                .Columns.Add("AccSubject", Type.GetType("System.String"))
+            End If
+            If ColEnabled.AccHandler = 1 Then
+                .Columns.Add("AccHandler", Type.GetType("System.String"))
+            End If
+            If ColEnabled.AccBox = 1 Then
+                .Columns.Add("AccBox", Type.GetType("System.String"))
+            End If
+            If UserSoftFn.OpenAccBoxBook = 1 And ColEnabled.AccBoxBook = 1 Then
+                .Columns.Add("AccBoxBook", Type.GetType("System.String"))
+            End If
+            If UserSoftFn.OpenAccBoxChnl = 1 And ColEnabled.AccBoxCnl = 1 Then
+                .Columns.Add("AccBoxCnl", Type.GetType("System.String"))
+            End If
+
+            If ColEnabled.SNo = 1 Then
+                .Columns.Add("SNo", Type.GetType("System.String"))
+            End If
+            If UserSoftSettings.ShowAddTime = 1 And ColEnabled.AddTime = 1 Then
+                .Columns.Add("AddTime", Type.GetType("System.String"))
+            End If
+            If ColEnabled.AddIp = 1 Then
+                .Columns.Add("AddIp", Type.GetType("System.String"))
+            End If
+
+            If UserSoftSettings.ShowGUID = 1 And ColEnabled.GUID = 1 Then
+                .Columns.Add("GUID", Type.GetType("System.String"))
+            End If
+        End With
+        ' Split below turns this list into the index table for the result array. Lookups use these
+        ' exact names, so renaming or dropping a field here breaks every ArrIndex call that names
+        ' it.
+        Dim StrSql As String = "AccBox.Title,AccAccRecord.Id,AccAccRecord.RowGUID,AccAccRecord.SNo,AccAccRecord.UserID,AccAccRecord.UserTitle,AccAccRecord.mRed,AccAccRecord.AccDay,AccAccRecord.AccTime,AccAccRecord.BoxKey,AccAccRecord.BookKey,AccAccRecord.CnlKey,AccAccRecord.cueKey,AccAccRecord.subjectKey,AccAccRecord.handlerKey,AccAccRecord.payTypeKey,AccAccRecord.voucherKey,AccAccRecord.BankKey,AccAccRecord.mType,AccAccRecord.eMoney,AccAccRecord.eMoneyHis,AccAccRecord.yMoneyHis,AccAccRecord.bankMoneyHis,AccAccRecord.Title,AccAccRecord.Explain,AccAccRecord.Exp1,AccAccRecord.Exp2,AccAccRecord.Exp3,AccAccRecord.memoSNo,AccAccRecord.AddIp,AccAccRecord.AddTime"
+        Dim LArr As Array = Split(StrSql, ",")
+        Dim LData
+        ' Only rows whose PassId matches the logged-in user are read, newest AddTime first, one
+        ' page at a time.
+        LData = ConnMod.DataPageList(" (AccAccRecord inner join AccBox On AccAccRecord.BoxKey=AccBox.BoxKey) ", "AccAccRecord.id", StrSql, ePageSize, SysPublic.BitValue(ePage), "AccAccRecord.PassId='" & SysPublic.SafeRequest(LoginUser.PassID, 1, 0) & "' " & QTrem, "", "AccAccRecord.AddTime Desc", 0, toViewListView)
+        ' Anything other than an array is treated as no rows, and a single placeholder row is
+        ' shown instead.
+        If IsArray(LData) Then
+            Dim i, nMax
+            ' The result is indexed as field by row, so the second dimension gives the last row
+            ' index on this page.
+            nMax = UBound(LData, 2)
+            For i = 0 To nMax
+                DtR = Dt.NewRow()
+                DtR("Id") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.Id"), i).ToString)
+                If ColEnabled.mRed = 1 Then
+                    DtR("mRed") = MainMod.mRedTitle(SysPublic.BitValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.mRed"), i).ToString), True)
+                End If
+                If ColEnabled.SNo = 1 Then
+                    DtR("SNo") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.SNo"), i))
+                End If
+                If ColEnabled.mType = 1 Then
+                    DtR("mType") = MainMod.AccRowmTypeTitle(SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.mType"), i)))
+                End If
+                Dim xValD, xValT
+                xValD = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.AccDay"), i))
+                ' A blank day is replaced by a fixed date so CDate does not fail on an empty
+                ' value.
+                Dim xDateD As Date = CDate(IIf(SysPublic.IsBlank(xValD), "1998-01-01", xValD))
+                If ColEnabled.AccDay = 1 Then
+                    DtR("AccDay") = xDateD.ToShortDateString
+                End If
+
+                xValT = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.AccTime"), i))
+                ' A blank time likewise gets a fixed fallback so CDate always has something to
+                ' parse.
+                Dim xDateT As Date = CDate(IIf(SysPublic.IsBlank(xValT), "00:00:01", xValT))
+                If ColEnabled.AccTime = 1 Then
+                    DtR("AccTime") = xDateT.ToShortTimeString
+                End If
+                If UserSoftFn.OpenUser = 1 Then
+                    If ColEnabled.UserID = 1 Then
+                        DtR("UserID") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.UserID"), i).ToString)
+                    End If
+                    If ColEnabled.UserTitle = 1 Then
+                        DtR("UserTitle") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.UserTitle"), i))
+                    End If
+                End If
+                If ColEnabled.AccBox = 1 Then
+                    DtR("AccBox") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccBox.Title"), i))
+                End If
+                If UserSoftFn.OpenAccBoxBook = 1 And ColEnabled.AccBoxBook = 1 Then
+                    DtR("AccBoxBook") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.BookKey"), i))
+                End If
+                If UserSoftFn.OpenAccBoxChnl = 1 And ColEnabled.AccBoxCnl = 1 Then
+                    DtR("AccBoxCnl") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.CnlKey"), i))
+                End If
+
+                If UserSoftFn.OpenCourse = 1 And ColEnabled.AccCue = 1 Then
+                    DtR("AccCue") = MainMod.GwItemKeyToTitle(txtcueKey, 1, SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.cueKey"), i)))
+                End If
+                If ColEnabled.AccSubject = 1 Then
+                    DtR("AccSubject") = MainMod.GwItemKeyToTitle(txtsubjectKey, 1, SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.subjectKey"), i)))
+                End If
+                If ColEnabled.AccHandler = 1 Then
+                    DtR("AccHandler") = MainMod.GwItemKeyToTitle(txthandlerKey, 1, SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.handlerKey"), i)))
+                End If
+                If ColEnabled.AccBank = 1 Then
+                    DtR("AccBank") = MainMod.GwItemKeyToTitle(txtBankKey, 1, SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.BankKey"), i)))
+                End If
+                If ColEnabled.bankMoneyHis = 1 Then
+                    DtR("bankMoneyHis") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.bankMoneyHis"), i))
+                End If
+                If ColEnabled.AccpayType = 1 Then
+                    DtR("AccpayType") = MainMod.GwItemKeyToTitle(txtpayTypeKey, 1, SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.payTypeKey"), i)))
+                End If
+                If ColEnabled.AccVoucher = 1 Then
+                    DtR("AccVoucher") = MainMod.GwItemKeyToTitle(txtvoucherKey, 1, SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.voucherKey"), i)))
+                End If
+                If ColEnabled.AccMemoSNo = 1 Then
+                    DtR("AccMemoSNo") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.memoSNo"), i))
+                End If
+                ' mType is read even when its column is hidden, because it decides the sign of the
+                ' three money columns. LCase makes the match ignore case.
+                Dim mType As String = LCase(SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.mType"), i)))
+                If ColEnabled.AccEMoney = 1 Then
+                    ' The minus sign is joined as text before CDbl. For example, mType "yz" with
+                    ' AccRowZMinus = 1 and a stored "12.5" gives "-12.5", then -12.5.
+                    DtR("AccEMoney") = CDbl(IIf((mType = "z" Or mType = "yz") And UserSoftSettings.AccRowZMinus = 1, "-", "") & SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.eMoney"), i)))
+                End If
+                If ColEnabled.AccEMoneyHis = 1 Then
+                    DtR("AccEMoneyHis") = CDbl(IIf((mType = "z" Or mType = "yz") And UserSoftSettings.AccRowZMinus = 1, "-", "") & SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.eMoneyHis"), i)))
+                End If
+                If ColEnabled.AccYMoneyHis = 1 Then
+                    DtR("AccYMoneyHis") = CDbl(IIf((mType = "z" Or mType = "yz") And UserSoftSettings.AccRowZMinus = 1, "-", "") & SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.yMoneyHis"), i)))
+                End If
+                If ColEnabled.Title = 1 Then
+                    DtR("Title") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.Title"), i))
+                End If
+                If ColEnabled.Explain = 1 Then
+                    DtR("Explain") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.Explain"), i))
+                End If
+                If ColEnabled.Exp1 = 1 Then
+                    DtR("Exp1") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.Exp1"), i))
+                End If
+                If ColEnabled.Exp2 = 1 Then
+                    DtR("Exp2") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.Exp2"), i))
+                End If
+                If ColEnabled.Exp3 = 1 Then
+                    DtR("Exp3") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.Exp3"), i))
+                End If
+                If UserSoftSettings.ShowAddTime = 1 And ColEnabled.AddTime = 1 Then
+                    DtR("AddTime") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.AddTime"), i))
+                End If
+                If ColEnabled.AddIp = 1 Then
+                    DtR("AddIp") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.AddIp"), i))
+                End If
+                If UserSoftSettings.ShowGUID = 1 And ColEnabled.GUID = 1 Then
+                    DtR("GUID") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.RowGUID"), i))
+                End If
+                Dt.Rows.Add(DtR)
+                ' Red rows are recorded as page-relative row indexes, each followed by a comma.
+                ' For example, red rows 0 and 3 append "0,3,". The ByRef string is appended to,
+                ' not reset, so the caller must pass it in empty.
+                mRedArrStr = IIf(SysPublic.BitValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.mRed"), i).ToString) = 0, mRedArrStr, mRedArrStr & i & ",")
+                ' A row index is appended to the blue list when BitValue of eMoney converts to 0,
+                ' using the same comma-terminated format and append behaviour as the red list.
+                mBlueArrStr = IIf(CDbl(SysPublic.BitValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.eMoney"), i).ToString)) = 0, mBlueArrStr & i & ",", mBlueArrStr)
+
+            Next
+        Else
+            DtR = Dt.NewRow()
+            ' The localized no-data text goes into Id, since that column is the only one
+            ' guaranteed to exist.
+            DtR("Id") = SysLanguageNet.GetLanguageData("text", "/Root/sPbcOpn/sData/noData")
+            Dt.Rows.Add(DtR)
+        End If
+        LoadDataTable = Dt
+    End Function
+
+#End Region
+
+End Class

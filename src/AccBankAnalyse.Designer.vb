@@ -1,0 +1,197 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class AccBankAnalyse
+    Inherits System.Windows.Forms.Form
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。  
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim ChartArea1 As System.Windows.Forms.DataVisualization.Charting.ChartArea = New System.Windows.Forms.DataVisualization.Charting.ChartArea()
+        Dim Legend1 As System.Windows.Forms.DataVisualization.Charting.Legend = New System.Windows.Forms.DataVisualization.Charting.Legend()
+        Dim Series1 As System.Windows.Forms.DataVisualization.Charting.Series = New System.Windows.Forms.DataVisualization.Charting.Series()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.txtBoxKey = New System.Windows.Forms.ComboBox()
+        Me.LabelAccBox = New System.Windows.Forms.Label()
+        Me.txtmType = New System.Windows.Forms.ComboBox()
+        Me.txtDateEnd = New System.Windows.Forms.DateTimePicker()
+        Me.BtnBegin = New System.Windows.Forms.Button()
+        Me.LabelTimeW = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.txtDateStart = New System.Windows.Forms.DateTimePicker()
+        Me.ShapeContainer1 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer()
+        Me.LineShape1 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.Chart1 = New System.Windows.Forms.DataVisualization.Charting.Chart()
+        Me.Panel1.SuspendLayout()
+        CType(Me.Chart1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.txtBoxKey)
+        Me.Panel1.Controls.Add(Me.LabelAccBox)
+        Me.Panel1.Controls.Add(Me.txtmType)
+        Me.Panel1.Controls.Add(Me.txtDateEnd)
+        Me.Panel1.Controls.Add(Me.BtnBegin)
+        Me.Panel1.Controls.Add(Me.LabelTimeW)
+        Me.Panel1.Controls.Add(Me.Label1)
+        Me.Panel1.Controls.Add(Me.txtDateStart)
+        Me.Panel1.Controls.Add(Me.ShapeContainer1)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(759, 45)
+        Me.Panel1.TabIndex = 6
+        '
+        'txtBoxKey
+        '
+        Me.txtBoxKey.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.txtBoxKey.FormattingEnabled = True
+        Me.txtBoxKey.Location = New System.Drawing.Point(64, 13)
+        Me.txtBoxKey.Name = "txtBoxKey"
+        Me.txtBoxKey.Size = New System.Drawing.Size(121, 20)
+        Me.txtBoxKey.TabIndex = 19
+        '
+        'LabelAccBox
+        '
+        Me.LabelAccBox.Location = New System.Drawing.Point(4, 13)
+        Me.LabelAccBox.Name = "LabelAccBox"
+        Me.LabelAccBox.Size = New System.Drawing.Size(63, 23)
+        Me.LabelAccBox.TabIndex = 18
+        Me.LabelAccBox.Text = "账套："
+        Me.LabelAccBox.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'txtmType
+        '
+        Me.txtmType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.txtmType.FormattingEnabled = True
+        Me.txtmType.Location = New System.Drawing.Point(470, 13)
+        Me.txtmType.Name = "txtmType"
+        Me.txtmType.Size = New System.Drawing.Size(89, 20)
+        Me.txtmType.TabIndex = 6
+        '
+        'txtDateEnd
+        '
+        Me.txtDateEnd.CustomFormat = "yyyy-MM-dd"
+        Me.txtDateEnd.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.txtDateEnd.Location = New System.Drawing.Point(370, 12)
+        Me.txtDateEnd.Name = "txtDateEnd"
+        Me.txtDateEnd.Size = New System.Drawing.Size(87, 21)
+        Me.txtDateEnd.TabIndex = 1
+        '
+        'BtnBegin
+        '
+        Me.BtnBegin.Location = New System.Drawing.Point(573, 11)
+        Me.BtnBegin.Name = "BtnBegin"
+        Me.BtnBegin.Size = New System.Drawing.Size(65, 23)
+        Me.BtnBegin.TabIndex = 4
+        Me.BtnBegin.Text = "分析"
+        Me.BtnBegin.UseVisualStyleBackColor = True
+        '
+        'LabelTimeW
+        '
+        Me.LabelTimeW.Location = New System.Drawing.Point(178, 12)
+        Me.LabelTimeW.Name = "LabelTimeW"
+        Me.LabelTimeW.Size = New System.Drawing.Size(79, 23)
+        Me.LabelTimeW.TabIndex = 3
+        Me.LabelTimeW.Text = "时间范围："
+        Me.LabelTimeW.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(356, 16)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(11, 12)
+        Me.Label1.TabIndex = 2
+        Me.Label1.Text = "-"
+        '
+        'txtDateStart
+        '
+        Me.txtDateStart.CustomFormat = "yyyy-MM-dd"
+        Me.txtDateStart.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.txtDateStart.Location = New System.Drawing.Point(263, 12)
+        Me.txtDateStart.Name = "txtDateStart"
+        Me.txtDateStart.Size = New System.Drawing.Size(87, 21)
+        Me.txtDateStart.TabIndex = 0
+        '
+        'ShapeContainer1
+        '
+        Me.ShapeContainer1.Location = New System.Drawing.Point(0, 0)
+        Me.ShapeContainer1.Margin = New System.Windows.Forms.Padding(0)
+        Me.ShapeContainer1.Name = "ShapeContainer1"
+        Me.ShapeContainer1.Shapes.AddRange(New Microsoft.VisualBasic.PowerPacks.Shape() {Me.LineShape1})
+        Me.ShapeContainer1.Size = New System.Drawing.Size(759, 45)
+        Me.ShapeContainer1.TabIndex = 5
+        Me.ShapeContainer1.TabStop = False
+        '
+        'LineShape1
+        '
+        Me.LineShape1.BorderColor = System.Drawing.SystemColors.AppWorkspace
+        Me.LineShape1.Name = "LineShape1"
+        Me.LineShape1.X1 = 3
+        Me.LineShape1.X2 = 224
+        Me.LineShape1.Y1 = 41
+        Me.LineShape1.Y2 = 41
+        '
+        'Chart1
+        '
+        ChartArea1.Name = "ChartArea1"
+        Me.Chart1.ChartAreas.Add(ChartArea1)
+        Me.Chart1.Dock = System.Windows.Forms.DockStyle.Fill
+        Legend1.Name = "Legend1"
+        Me.Chart1.Legends.Add(Legend1)
+        Me.Chart1.Location = New System.Drawing.Point(0, 45)
+        Me.Chart1.Name = "Chart1"
+        Series1.ChartArea = "ChartArea1"
+        Series1.Legend = "Legend1"
+        Series1.Name = "Series1"
+        Me.Chart1.Series.Add(Series1)
+        Me.Chart1.Size = New System.Drawing.Size(759, 487)
+        Me.Chart1.TabIndex = 7
+        Me.Chart1.Text = "Chart1"
+        '
+        'AccBankAnalyse
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(759, 532)
+        Me.Controls.Add(Me.Chart1)
+        Me.Controls.Add(Me.Panel1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Name = "AccBankAnalyse"
+        Me.Text = "账户分析"
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel1.PerformLayout()
+        CType(Me.Chart1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents txtDateEnd As System.Windows.Forms.DateTimePicker
+    Friend WithEvents BtnBegin As System.Windows.Forms.Button
+    Friend WithEvents LabelTimeW As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtDateStart As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ShapeContainer1 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Friend WithEvents LineShape1 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents Chart1 As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents txtmType As System.Windows.Forms.ComboBox
+    Public WithEvents txtBoxKey As System.Windows.Forms.ComboBox
+    Friend WithEvents LabelAccBox As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,55 @@
+Imports System.Drawing.Drawing2D
+Imports CyteVelSysPublicNet.SysPublicMod
+Imports CyteVelSysPublicNet.SysNetMod
+Imports CyteVelSysPublicNet.SysLanguageNet
+Public Class SafeLoginPwd
+
+    Private Sub btnCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheck.Click
+        Dim Pwd As String = Trim(SafeRequest(txtPwd.Text, 1, 0))
+        If IsBlank(Pwd) Then
+            MsgBox(GetLanguageData("text", "/Root/sFrm/LockSafe/Msg/Form.Err.1"), MsgBoxStyle.OkOnly, GetLanguageData("t", "/Root/sFrm/LockSafe/Msg/Form.Err.1"))
+            txtPwd.Focus()
+            Exit Sub
+        End If
+
+        If Md5(Pwd, 16).ToString = LoginUser.PassWord.ToString Then
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
+            Dispose()
+
+        Else
+            MsgBox(GetLanguageData("text", "/Root/sFrm/LockSafe/Msg/Form.Err.2"), MsgBoxStyle.OkOnly, GetLanguageData("t", "/Root/sFrm/LockSafe/Msg/Form.Err.2"))
+            txtPwd.Focus()
+            Exit Sub
+        End If
+        Me.Close()
+
+    End Sub
+
+    Private Sub txtPwd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPwd.KeyDown
+
+        Select Case e.KeyCode
+            Case Keys.Enter
+                btnCheck.PerformClick()
+
+        End Select
+
+    End Sub
+
+
+    Private Sub Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        LoadFrmLanguage()
+    End Sub
+
+    Public Sub LoadFrmLanguage()
+        Me.Text = GetLanguageData("SafeLoginT", "/Root/sFrm/LockSafe")
+
+        LabelPwd.Text = GetLanguageData("Caption", "/Root/sFrm/LockSafe/Form/Pwd")
+        SetObjFontGUI(LabelPwd, "/Root/sFrm/LockSafe/Form/Pwd")
+        SetObjFontGUI(txtPwd, "/Root/sFrm/LockSafe/Form/Pwd")
+
+        btnCheck.Text = GetLanguageData("Caption", "/Root/sFrm/LockSafe/Form/btnCheck")
+        SetObjFontGUI(btnCheck, "/Root/sFrm/LockSafe/Form/btnCheck")
+
+    End Sub
+
+End Class
