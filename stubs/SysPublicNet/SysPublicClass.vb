@@ -1,0 +1,5 @@
+' Stand-in for the maker's shared library (GatherWealthSysPublicNet, also spelled CyteVelSysPublicNet), which can't be had.
+Namespace GatherWealthSysPublicNet
+    Public Class SysPublicClass
+    End Class
+End Namespace
