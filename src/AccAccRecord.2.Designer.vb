@@ -72,5 +72,9 @@ Partial Class AccAccRecord
     Friend WithEvents WorkMenuItemSYS As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents WorkMenuItemSYZ As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents WorkMenuItemSS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WorkMenuItemSZ As System.Windows.Forms.ToolStripMenuItem
+    'Windows Form Designer 所需
+    Private components As System.ComponentModel.IContainer
 
 End Class

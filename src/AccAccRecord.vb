@@ -1,5 +1,95 @@
 Partial Public Class AccAccRecord
     Inherits System.Windows.Forms.Form
+    ''' <summary>
+    ''' 0 means a standalone MDI window with its own tab; 1 means the form is docked in another
+    ''' form's panel (MainMod.AccAccRecordGoToSpace).
+    ''' </summary>
+    Friend toSpace As Integer = 0
+    ''' <summary>
+    ''' Extra conditions set by AccBook after opening (the list has no book or channel filter box);
+    ''' every search adds them.
+    ''' </summary>
+    Public RowBookKeyTrem As String = "", RowCnlKeyTrem As String = ""
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    Private FrmLoaded As Boolean
+    Private Sub AccAccRecord_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        If toSpace = 0 Then Me.MdiParent = sFrame
+        ' Mono raises Load once more from inside the MdiParent setter; the tab and lists are made once.
+        If FrmLoaded Then Exit Sub
+        FrmLoaded = True
+        If toSpace = 0 Then sFrame.AddPageTabItem(Me.Tag, Me.Text)
+        PictureExtHide()                                       '隐藏展开层
+        With Me.MultiColHeaderDgv1
+            .ReadOnly = True                 '内容不可编辑
+            .AllowUserToAddRows = False
+            .AllowUserToDeleteRows = False
+        End With
+        SchTypeList(Me.txtSchType)                                  '搜索条件
+        Me.txtSchType.SelectedIndex = 0
+        Me.txtPageSize.Text = UserSoftSettings.PageSize             '默认显示行数设置
+        txtBoxKeyList(Me.txtBoxKey)
+        Me.txtBoxKey.SelectedIndex = 0
+        loadKeyListAll()
+        If toSpace = 0 Then
+            SysNet.FormEffect(Me, "in", SoftLocationSetting.FrmEffect)
+        End If
+    End Sub
+
+    Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        If toSpace = 0 Then
+            sFrame.DelPageTabItem(Me.Tag)
+            SysNet.FormEffect(Me, "out", SoftLocationSetting.FrmEffect)
+        End If
+    End Sub
+
+    Public Sub SchTypeList(ByRef obj)
+        With obj
+            .Items.Add(New GwItem(AccRowColumnsTitle("SNo"), "SNo", "", "", ""))
+            .Items.Add(New GwItem(AccRowColumnsTitle("UserID"), "UserID", "", "", ""))
+            .Items.Add(New GwItem(AccRowColumnsTitle("UserTitle"), "UserTitle", "", "", ""))
+            .Items.Add(New GwItem(AccRowColumnsTitle("Title"), "Title", "", "", ""))
+            .Items.Add(New GwItem(AccRowColumnsTitle("Explain"), "Explain", "", "", ""))
+            .Items.Add(New GwItem(AccRowColumnsTitle("Exp1"), "Exp1", "", "", ""))
+            .Items.Add(New GwItem(AccRowColumnsTitle("Exp2"), "Exp2", "", "", ""))
+            .Items.Add(New GwItem(AccRowColumnsTitle("Exp3"), "Exp3", "", "", ""))
+            .Items.Add(New GwItem(AccRowColumnsTitle("AccMemoSNo"), "memoSNo", "", "", ""))
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Fills the filter lists (project, subject, handler, pay type, voucher, bank) with the same
+    ''' items an account set window loads, keyed by value as LoadDataTable's GwItemKeyToTitle reads
+    ''' them. Subjects hold both the income and the expense list.
+    ''' </summary>
+    Private Sub loadKeyListAll()
+        Dim keyBox As New AccBox
+        With keyBox
+            .loadKeyListAll()
+            txtcueKey.Items.AddRange(.txtcueKey.Items.Cast(Of Object).ToArray)
+            txtsubjectKey.Items.AddRange(.txtsubjectKeyIn.Items.Cast(Of Object).ToArray)
+            txtsubjectKey.Items.AddRange(.txtsubjectKeyOut.Items.Cast(Of Object).ToArray)
+            txthandlerKey.Items.AddRange(.txthandlerKey.Items.Cast(Of Object).ToArray)
+            txtpayTypeKey.Items.AddRange(.txtpayTypeKey.Items.Cast(Of Object).ToArray)
+            txtvoucherKey.Items.AddRange(.txtvoucherKey.Items.Cast(Of Object).ToArray)
+            txtBankKey.Items.AddRange(.txtBankKey.Items.Cast(Of Object).ToArray)
+        End With
+        keyBox.Dispose()
+    End Sub
 
 #Region "读取账目列表"
     ''' <summary>
@@ -272,5 +362,89 @@ Partial Public Class AccAccRecord
     End Function
 
 #End Region
+
+    ''' <summary>
+    ''' Fills the grid with one page: columns as LoadDataTable makes them, captions from
+    ''' AccRowColumnsTitle, red-reversal rows red and zero-amount rows blue when the user's
+    ''' settings ask for it.
+    ''' </summary>
+    Public Sub LoadDBList(Optional ByVal QTrem As String = "", Optional ByVal ePage As Integer = 0, Optional ByVal ePageSize As Integer = 0)
+        Dim mRedArrStr As String = "", mBlueArrStr As String = ""
+        LoadDataPic(PicLoadData, "load")
+        With MultiColHeaderDgv1
+            .DataSource = LoadDataTable(mRedArrStr, mBlueArrStr, QTrem, ePage, ePageSize)
+            For Each dgvCol As DataGridViewColumn In .Columns
+                dgvCol.HeaderText = AccRowColumnsTitle(dgvCol.Name)
+            Next
+            If UserSoftSettings.AccRowRedHilite = 1 Then
+                For Each rowI As String In Split(mRedArrStr, ",")
+                    If IsNumeric(rowI) Then .Rows(CInt(rowI)).DefaultCellStyle.ForeColor = Color.Red
+                Next
+            End If
+            If UserSoftSettings.AccRowZeroHilite = 1 Then
+                For Each rowI As String In Split(mBlueArrStr, ",")
+                    If IsNumeric(rowI) Then .Rows(CInt(rowI)).DefaultCellStyle.ForeColor = Color.Blue
+                Next
+            End If
+        End With
+        LoadDataPic(PicLoadData, "")
+    End Sub
+
+    '搜索
+    Public Sub SearchBin()
+        ' txtPage is 1-based in the UI and is passed as a 0-based page.
+        LoadDBList(SearchTrem(), SysPublic.BitValue(Me.txtPage.Text) - 1, SysPublic.BitTrueValue(Me.txtPageSize.Text))
+        PictureExtHide()
+    End Sub
+
+    ''' <summary>
+    ''' The condition built from the search bar and the extended filters, in the same way
+    ''' AccAccRowReport reads them: date range on AddTime or AccDay, keyword on the chosen field,
+    ''' account set ("all" = none), project ("root" = none), bank, subject, handler, pay type,
+    ''' voucher, plus RowBookKeyTrem / RowCnlKeyTrem.
+    ''' </summary>
+    Public Function SearchTrem() As String
+        Dim QTrem As String = "(AccAccRecord." & IIf(txtTimeAccDay.Checked, "AccDay", "AddTime") & " Between '" & DateTimeBegin.Value & "' And '" & DateTimeEnd.Value & "')"
+        Dim schType As String = SltKey(txtSchType), schTxt As String = SysPublic.SafeRequest(Trim(txtKeyWords.Text), 1, 0)
+        If Not SysPublic.IsBlank(schType) And Not SysPublic.IsBlank(schTxt) Then
+            QTrem &= " And AccAccRecord." & schType & " like '%" & schTxt & "%'"
+        End If
+        Dim keyFld() As String = {"BoxKey", "cueKey", "BankKey", "subjectKey", "handlerKey", "payTypeKey", "voucherKey"}
+        Dim keyObj() As ComboBox = {txtBoxKey, txtcueKey, txtBankKey, txtsubjectKey, txthandlerKey, txtpayTypeKey, txtvoucherKey}
+        For i As Integer = 0 To UBound(keyFld)
+            Dim eKey As String = SltKey(keyObj(i))
+            If Not SysPublic.IsBlank(eKey) And LCase(eKey) <> "all" And LCase(eKey) <> "root" Then
+                QTrem &= " And AccAccRecord." & keyFld(i) & "='" & eKey & "'"
+            End If
+        Next
+        For Each eTrem As String In {RowBookKeyTrem, RowCnlKeyTrem}
+            If Not SysPublic.IsBlank(eTrem) Then QTrem &= " And " & eTrem
+        Next
+        Return QTrem
+    End Function
+
+    ' The chosen item's key, or the typed text when no item is chosen (as AccAccRowReport reads it).
+    Private Function SltKey(ByVal eObj As ComboBox) As String
+        Dim eItem As GwItem = TryCast(eObj.SelectedItem, GwItem)
+        Return SysPublic.SafeRequest(If(eItem Is Nothing, eObj.Text, eItem.value), 1, 0)
+    End Function
+
+    ' Ids of the selected grid rows, comma-joined (the no-data row has none).
+    Public Function SltRowIds() As String
+        Dim ids As New List(Of String)
+        For Each dgvRow As DataGridViewRow In MultiColHeaderDgv1.SelectedRows
+            If IsNumeric(dgvRow.Cells("Id").Value) Then ids.Add(dgvRow.Cells("Id").Value)
+        Next
+        Return String.Join(",", ids)
+    End Function
+
+    ' Every row that matches the current search, with captions as column names.
+    Public Function AllRowsDataTable() As DataTable
+        Dim Dt As DataTable = LoadDataTable("", "", SearchTrem(), 0, 0, 1)
+        For Each dc As DataColumn In Dt.Columns
+            dc.ColumnName = AccRowColumnsTitle(dc.ColumnName)
+        Next
+        Return Dt
+    End Function
 
 End Class

@@ -15,9 +15,9 @@ Public Class AccBankAdd
             txtTitle.Focus() : Exit Sub
         End If
 
-        cBankSNo = CStr(EnData(LoginUser.sseOpen, 256, 256, LoginUser.sseKey, cBankSNo))
-        cBankAddress = CStr(EnData(LoginUser.sseOpen, 256, 256, LoginUser.sseKey, cBankAddress))
-        cSseColumn = CStr(EnData(LoginUser.sseOpen, 256, 256, LoginUser.sseKey, cSseColumn))
+        cBankSNo = CStr(SysSecret.EnData(LoginUser.sseOpen, 256, 256, LoginUser.sseKey, cBankSNo))
+        cBankAddress = CStr(SysSecret.EnData(LoginUser.sseOpen, 256, 256, LoginUser.sseKey, cBankAddress))
+        cSseColumn = CStr(SysSecret.EnData(LoginUser.sseOpen, 256, 256, LoginUser.sseKey, cSseColumn))
 
         cBankKey = CStr(AutoZmStr(3) & guidToKey(9, 19) & Auto0ToNumbStr(9) & Auto0ToNumbStr(9))
         If PostRsRows("Insert Into AccBank " & _

@@ -59,7 +59,7 @@ Public Class AccBoxAdd
             Exit Sub
         End If
 
-        sseColumnS = EnData(LoginUser.sseOpen, 256, 256, LoginUser.sseKey, sseColumn)
+        sseColumnS = SysSecret.EnData(LoginUser.sseOpen, 256, 256, LoginUser.sseKey, sseColumn)
 
         sBoxKey = AutoZmStr(3) & guidToKey(9, 19) & Auto0ToNumbStr(9) & Auto0ToNumbStr(9)
 

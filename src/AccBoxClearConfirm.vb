@@ -27,8 +27,8 @@ Public Class AccBoxClearConfirm
             Me.Hide()
             Dim sList() As String
             Dim sKey As String
-            ' sltKey holds space-separated set keys, for example "K1 K2" gives two passes.
-            sList = Split(sltKey, " ")
+            ' sltKey holds comma-separated set keys, as AccBoxClear joins them: "K1,K2" gives two passes.
+            sList = Split(sltKey, ",")
             For i As Integer = 0 To UBound(sList)
                 sKey = Trim(sList(i))
                 If delAccBoxData.Checked Then

@@ -351,7 +351,7 @@ Public Class AccType
                 .FormBorderStyle = FormBorderStyle.None
                 .dataAccTypeKey = keyCode
                 .dataAccType = dataAccType
-                .Text = Me.Text & " " & SysListView.ListViewGetData(ListView1, Array("Key", Trim(keyCode), "", True), New String() {"subItems", "HeaderTitle"}) & " 账务分析"
+                .Text = Me.Text & " " & SysListView.ListViewGetData(ListView1, {"Key", Trim(keyCode), "", True}, New String() {"subItems", "HeaderTitle"}) & " 账务分析"
                 .Tag = tForm
                 '选项卡
                 CObj(SysFrm.FrmFindHandle(CType(Me.ParentForm.Handle, Long))).SplitContainer1.Panel2.Controls.Add(updFrm)

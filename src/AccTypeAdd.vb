@@ -17,7 +17,7 @@ Public Class AccTypeAdd
         End If
 
         '数据加密
-        saveStrEnData = CStr(EnData(LoginUser.sseOpen, 256, 256, LoginUser.sseKey, sseColumn))
+        saveStrEnData = CStr(SysSecret.EnData(LoginUser.sseOpen, 256, 256, LoginUser.sseKey, sseColumn))
 
         saveTypeKey = CStr(AutoZmStr(3) & guidToKey(9, 19) & Auto0ToNumbStr(9) & Auto0ToNumbStr(9))
 

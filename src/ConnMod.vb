@@ -463,7 +463,7 @@ Hell:
                 Dim SqlText As String
 
                 nRows1 = Int(Page) * Int(PageSize)                 '起始记录
-                nRows2 = (Int(Page) + 1) * Int(PageSize)           '当前页
+                nRows2 = Int(PageSize)                             '每页行数
 
                 SqlText = "Select " & SltFields & " From " & TabName & " " & IIf(SysPublic.IsBlank(TermStr), "", " Where " & TermStr) & IIf(SysPublic.IsBlank(GroupStr), "", " Group By  " & GroupStr) & " Order By " & OrderStr & " limit " & nRows1 & "," & nRows2
 

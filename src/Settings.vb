@@ -72,7 +72,7 @@ Module Settings
         If FileIsExist(SoftDataBase.DBFile.File) Then
             ' The whole file is decrypted once, and every connection value below is read from that
             ' plain text.
-            SoftDataBase.DBFile.FileWords = AscxDecrypt(GetFileWords(SoftDataBase.DBFile.File))
+            SoftDataBase.DBFile.FileWords = SysNet.AscxDecrypt(GetFileWords(SoftDataBase.DBFile.File))
             SoftDataBase.DBType = BitValue(Trim(ConfigIni(SoftDataBase.DBFile.FileWords, "DBType")).ToString)
             SoftDataBase.DBIP = Trim(ConfigIni(SoftDataBase.DBFile.FileWords, "DBIP"))
             SoftDataBase.DBPort = Trim(ConfigIni(SoftDataBase.DBFile.FileWords, "DBPort"))

@@ -52,7 +52,7 @@ Public Class ShowFldConfig
         End With
     End Function
 
-    Public Sub InsertListViewT(Title As String, TitleV As String, Tv As String, tVV As String, tTip As String, Optional tTipV As String = "")
+    Public Sub InsertListViewT(Title As String, TitleV As String, Tv As String, tVV As String, Optional tTip As String = "", Optional tTipV As String = "")
         ' A blank caption is taken from the stored value, where "0" gives the V0 text and "1"
         ' gives the V1 text.
         If IsBlank(Tv) Then Tv = ShowFldVSltFieldV(tVV)

@@ -145,7 +145,7 @@ Public Class UserItemAnalyse
                 ' The picker text is turned back into a Date, which relies on the yyyy-MM-dd
                 ' format set in Load.
                 Dim dateBegin As Date = txtDateStart.Text
-                Dim days As Long = DateDiff(DateInterval.Day, dateBegin, txtDateEnd.Text)
+                Dim days As Long = DateDiff(DateInterval.Day, dateBegin, CDate(txtDateEnd.Text))
                 Dim dayi As Long
                 ' One point per day, both ends included, so point index equals dayi. With a 30-day
                 ' DayInterval this gives 31 points. If the end date is before the start, days is

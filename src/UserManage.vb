@@ -1,5 +1,5 @@
-Imports PrintDataTable = CyteVelSysPublicNet.PrintDataTableClass
-Imports FormCla = CyteVelSysPublicNet.FormClass
+Imports PrintDataTable = GatherWealthSysPublicNet.PrintDataTableClass
+Imports FormCla = GatherWealthSysPublicNet.FormClass
 
 
 Public Class UserManage

@@ -30,7 +30,7 @@ Public Class UserSlt
                         If checkDataSeeKey() = False Then
                             Exit Sub
                         End If
-                        strWhere = " IsSSE=1 And " & SchType & " = '" & EnStrKey(256, 256, LoginUser.sseKey, KeyWords) & "'"
+                        strWhere = " IsSSE=1 And " & SchType & " = '" & SysSecret.EnStrKey(256, 256, LoginUser.sseKey, KeyWords) & "'"
                         txtIsPrecise.Checked = True
                     Else
                         strWhere = " IsSSE=0 And " & SchType & " like '%" & KeyWords & "%'"

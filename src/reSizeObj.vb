@@ -1,6 +1,6 @@
 Public Class reSizeObj
       Private WithEvents MyTimer As New Timer
-      Private eObj, eFType As String, eObjYWidth As Integer, eObjYHeight As Integer, eObjYSize As Size
+      Private eObj As Object, eFType As String, eObjYWidth As Integer, eObjYHeight As Integer, eObjYSize As Size
       ''' <summary>
       ''' FType "in" grows the object to the given width and height, and "out" shrinks its visible
       ''' region. Any other value stops at the first tick.

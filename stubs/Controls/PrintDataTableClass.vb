@@ -1,5 +1,90 @@
 ' Stand-in for the maker's shared library (GatherWealthSysPublicNet, also spelled CyteVelSysPublicNet), which can't be had.
+Imports System.Drawing.Printing
+
 Namespace GatherWealthSysPublicNet
+    ''' <summary>Prints a DataTable as a grid of text under its column captions, with the page setup saved by gwPrintPageSetup.</summary>
     Public Class PrintDataTableClass
+        Private ReadOnly Data As DataTable, StartupPathV As String
+        Private Setting As Integer()
+        Private ErrPrintSettingV As String = "Error: 打印设置有误."
+        Private PageTxtV As String = "Page "
+        Private ReadOnly ErrNoPrinterV As String = "Error: 没有找到默认的打印机."
+        Private widths As Single(), rowIndex As Integer, pageNo As Integer
+
+        Sub New(ByVal dt As DataTable, ByVal startupPath As String)
+            Data = dt : StartupPathV = startupPath
+        End Sub
+
+        Public WriteOnly Property LanguageErrPrintSetting As String
+            Set(ByVal value As String)
+                ErrPrintSettingV = value
+            End Set
+        End Property
+
+        ''' <summary>Text before the page number in each page's footer.</summary>
+        Public WriteOnly Property LanguagePageTxt As String
+            Set(ByVal value As String)
+                PageTxtV = value
+            End Set
+        End Property
+
+        ''' <summary>Reads the page setup saved under "PrintCfg_Grid_" + ePage in configFile; False (after a message) when it is damaged.</summary>
+        Public Function PrintSettingBin(ByVal eObj As Object, ByVal ePage As String, ByVal configFile As String) As Boolean
+            Setting = gwPrintPageSetup.ClassPageSetup.ReadSetting(configFile, StartupPathV, "PrintCfg_Grid_" & ePage)
+            If Setting Is Nothing OrElse (Setting.All(Function(v) v >= 0) AndAlso Setting(0) > 0 AndAlso Setting(1) > 0) Then Return True
+            Setting = Nothing
+            MsgBox(ErrPrintSettingV, MsgBoxStyle.Exclamation)
+            Return False
+        End Function
+
+        ''' <summary>quietly = 1 prints on the default printer at once; otherwise the print dialog asks first.</summary>
+        Public Sub Print(ByVal quietly As Integer)
+            Using doc As New PrintDocument
+                If Not doc.PrinterSettings.IsValid Then MsgBox(ErrNoPrinterV, MsgBoxStyle.Exclamation) : Return
+                doc.DocumentName = Data.TableName
+                If Setting IsNot Nothing Then gwPrintPageSetup.ClassPageSetup.Apply(Setting, doc.DefaultPageSettings)
+                rowIndex = 0 : pageNo = 0 : widths = Nothing
+                AddHandler doc.PrintPage, AddressOf PrintPage
+                If quietly = 1 Then doc.Print() : Return
+                Using dlg As New PrintDialog With {.Document = doc, .UseEXDialog = True}
+                    If dlg.ShowDialog() = DialogResult.OK Then doc.Print()
+                End Using
+            End Using
+        End Sub
+
+        Private Sub PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+            Dim g As Graphics = e.Graphics, m As Rectangle = e.MarginBounds, cols As Integer = Data.Columns.Count
+            Using f As New Font(FontFamily.GenericSansSerif, 9), fb As New Font(f, FontStyle.Bold), sf As New StringFormat(StringFormatFlags.NoWrap) With {.Trimming = StringTrimming.EllipsisCharacter}
+                Dim h As Single = f.GetHeight(g) + 4
+                If widths Is Nothing Then
+                    ' Each column as wide as its longest text, all shrunk together when they don't fit across the page.
+                    widths = Enumerable.Range(0, cols).Select(Function(c) Data.Rows.Cast(Of DataRow).Select(Function(r) g.MeasureString(Convert.ToString(r(c)), f).Width).
+                        DefaultIfEmpty(0).Max()).ToArray()
+                    For c As Integer = 0 To cols - 1
+                        widths(c) = Math.Max(widths(c), g.MeasureString(Data.Columns(c).Caption, fb).Width) + 6
+                    Next
+                    Dim k As Single = Math.Min(1, m.Width / Math.Max(1, widths.Sum()))
+                    widths = widths.Select(Function(w) w * k).ToArray()
+                End If
+                pageNo += 1
+                Dim y As Single = m.Top
+                Dim drawRow = Sub(cells As IEnumerable(Of String), font As Font)
+                                  Dim x As Single = m.Left
+                                  For Each t In cells.Select(Function(s, c) New With {s, c})
+                                      g.DrawString(t.s, font, Brushes.Black, New RectangleF(x, y + 2, widths(t.c), h), sf)
+                                      x += widths(t.c)
+                                  Next
+                                  y += h
+                                  g.DrawLine(Pens.Gray, m.Left, y, x, y)
+                              End Sub
+                drawRow(Data.Columns.Cast(Of DataColumn).Select(Function(c) c.Caption), fb)
+                While rowIndex < Data.Rows.Count AndAlso y + h <= m.Bottom
+                    drawRow(Data.Rows(rowIndex).ItemArray.Select(Function(v) Convert.ToString(v)), f)
+                    rowIndex += 1
+                End While
+                g.DrawString(PageTxtV & pageNo, f, Brushes.Black, New RectangleF(m.Left, m.Bottom + 4, m.Width, h), New StringFormat With {.Alignment = StringAlignment.Center})
+            End Using
+            e.HasMorePages = rowIndex < Data.Rows.Count
+        End Sub
     End Class
 End Namespace
