@@ -45,6 +45,7 @@ Partial Public Class AccAccRecord
         txtBoxKeyList(Me.txtBoxKey)
         Me.txtBoxKey.SelectedIndex = 0
         loadKeyListAll()
+        Me.DateTimeEnd.Value = Date.Now.Date.AddDays(1)               '默认截止到明天零点, as MainMod's openers set it
         If toSpace = 0 Then
             SysNet.FormEffect(Me, "in", SoftLocationSetting.FrmEffect)
         End If

@@ -276,9 +276,7 @@ Module MainMod
                 ' covers the last 30 days plus today. Both Value and Text are set, and only after
                 ' Show.
                 .DateTimeBegin.Value = Date.Now.Date.AddDays(-UserSoftSettings.DayInterval)
-                .DateTimeBegin.Text = Date.Now.Date.AddDays(-UserSoftSettings.DayInterval)
                 .DateTimeEnd.Value = Date.Now.Date.AddDays(1)
-                .DateTimeEnd.Text = Date.Now.Date.AddDays(1)
                 .LoadDBList(QTrem, 0, 0)
                 .BringToFront()
             End With
@@ -288,9 +286,7 @@ Module MainMod
             With resultF
                 .Show()
                 .DateTimeBegin.Value = Date.Now.Date.AddDays(-UserSoftSettings.DayInterval)
-                .DateTimeBegin.Text = Date.Now.Date.AddDays(-UserSoftSettings.DayInterval)
                 .DateTimeEnd.Value = Date.Now.Date.AddDays(1)
-                .DateTimeEnd.Text = Date.Now.Date.AddDays(1)
                 ' The reused form reloads with QTrem only, without the two extra zero arguments
                 ' the new-form branch passes.
                 .LoadDBList(QTrem)
@@ -316,9 +312,7 @@ Module MainMod
                 spaceObj.Controls.Add(objF)
                 .Show()
                 .DateTimeBegin.Value = Date.Now.Date.AddDays(-UserSoftSettings.DayInterval)
-                .DateTimeBegin.Text = Date.Now.Date.AddDays(-UserSoftSettings.DayInterval)
                 .DateTimeEnd.Value = Date.Now.Date.AddDays(1)
-                .DateTimeEnd.Text = Date.Now.Date.AddDays(1)
                 .LoadDBList(QTrem, 0, 0)
                 .BringToFront()
             End With

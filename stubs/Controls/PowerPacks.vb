@@ -96,7 +96,9 @@ Namespace Microsoft.VisualBasic.PowerPacks
         Sub New()
             Shapes = New ShapeCollection(Me)
             Dock = DockStyle.Fill
-            SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer, True)
+            ' Transparent: the parent paints beneath (raising its Paint event, where src moves the lines).
+            SetStyle(ControlStyles.SupportsTransparentBackColor Or ControlStyles.ResizeRedraw, True)
+            BackColor = Color.Transparent
         End Sub
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             MyBase.OnPaint(e)
@@ -108,7 +110,7 @@ Namespace Microsoft.VisualBasic.PowerPacks
 End Namespace
 
 Namespace Microsoft.VisualBasic.PowerPacks.Printing
-    ''' <summary>Prints an image of Form, scaled down to the page's margin bounds when larger.</summary>
+    ''' <summary>Prints an image of Form's client area, scaled down to the page's margin bounds when larger.</summary>
     Public Class PrintForm
         Inherits System.ComponentModel.Component
         Private settingsV As PrinterSettings
@@ -131,8 +133,9 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
         End Sub
 
         Public Sub Print()
-            Using img As New Bitmap(Form.Width, Form.Height), doc As New PrintDocument
-                Form.DrawToBitmap(img, New Rectangle(Point.Empty, img.Size))
+            ' The client area as it is on screen (Mono's DrawToBitmap leaves out the child controls).
+            Using img As New Bitmap(Form.ClientSize.Width, Form.ClientSize.Height), g As Graphics = Graphics.FromImage(img), doc As New PrintDocument
+                g.CopyFromScreen(Form.PointToScreen(Point.Empty), Point.Empty, img.Size)
                 doc.DocumentName = DocumentName
                 doc.PrinterSettings = PrinterSettings
                 doc.DefaultPageSettings.Margins = PrinterSettings.DefaultPageSettings.Margins

@@ -53,9 +53,12 @@ Namespace GatherWealthSysPublicNet
         End Sub
 
         Private Sub PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
-            Dim g As Graphics = e.Graphics, m As Rectangle = e.MarginBounds, cols As Integer = Data.Columns.Count
-            Using f As New Font(FontFamily.GenericSansSerif, 9), fb As New Font(f, FontStyle.Bold), sf As New StringFormat(StringFormatFlags.NoWrap) With {.Trimming = StringTrimming.EllipsisCharacter}
-                Dim h As Single = f.GetHeight(g) + 4
+            ' Drawn in points: Mono's printer graphics places text right only in that unit.
+            Dim g As Graphics = e.Graphics, cols As Integer = Data.Columns.Count, b As Rectangle = e.MarginBounds
+            g.PageUnit = GraphicsUnit.Point
+            Dim m As New RectangleF(b.X * 0.72F, b.Y * 0.72F, b.Width * 0.72F, b.Height * 0.72F)
+            Using f As New Font(FontFamily.GenericSansSerif, 9), fb As New Font(f, FontStyle.Bold)
+                Dim h As Single = f.SizeInPoints * 2
                 If widths Is Nothing Then
                     ' Each column as wide as its longest text, all shrunk together when they don't fit across the page.
                     widths = Enumerable.Range(0, cols).Select(Function(c) Data.Rows.Cast(Of DataRow).Select(Function(r) g.MeasureString(Convert.ToString(r(c)), f).Width).
@@ -71,20 +74,31 @@ Namespace GatherWealthSysPublicNet
                 Dim drawRow = Sub(cells As IEnumerable(Of String), font As Font)
                                   Dim x As Single = m.Left
                                   For Each t In cells.Select(Function(s, c) New With {s, c})
-                                      g.DrawString(t.s, font, Brushes.Black, New RectangleF(x, y + 2, widths(t.c), h), sf)
+                                      g.DrawString(Fit(g, t.s, font, widths(t.c) - 4), font, Brushes.Black, x, y + 2)
                                       x += widths(t.c)
                                   Next
                                   y += h
                                   g.DrawLine(Pens.Gray, m.Left, y, x, y)
                               End Sub
                 drawRow(Data.Columns.Cast(Of DataColumn).Select(Function(c) c.Caption), fb)
-                While rowIndex < Data.Rows.Count AndAlso y + h <= m.Bottom
+                Do While rowIndex < Data.Rows.Count   ' at least one row a page, then as many as fit
                     drawRow(Data.Rows(rowIndex).ItemArray.Select(Function(v) Convert.ToString(v)), f)
                     rowIndex += 1
-                End While
-                g.DrawString(PageTxtV & pageNo, f, Brushes.Black, New RectangleF(m.Left, m.Bottom + 4, m.Width, h), New StringFormat With {.Alignment = StringAlignment.Center})
+                    If y + h > m.Bottom Then Exit Do
+                Loop
+                Dim footer As String = PageTxtV & pageNo
+                g.DrawString(footer, f, Brushes.Black, m.Left + (m.Width - g.MeasureString(footer, f).Width) / 2, m.Bottom + 4)
             End Using
             e.HasMorePages = rowIndex < Data.Rows.Count
         End Sub
+
+        ''' <summary>s, cut short with "…" when wider than w.</summary>
+        Private Shared Function Fit(ByVal g As Graphics, ByVal s As String, ByVal f As Font, ByVal w As Single) As String
+            If g.MeasureString(s, f).Width <= w Then Return s
+            Do While s.Length > 0 AndAlso g.MeasureString(s & "…", f).Width > w
+                s = s.Remove(s.Length - 1)
+            Loop
+            Return s & "…"
+        End Function
     End Class
 End Namespace

@@ -62,7 +62,7 @@ Namespace Microsoft.Reporting.WinForms
             Dim lines As List(Of String) = TextLines()
             For p As Integer = 0 To Math.Max(0, lines.Count - 1) \ perPage
                 Dim s As Stream = createStream("page" & (p + 1), "emf", Nothing, "image/x-emf", True)
-                EmfText.Write(s, lines.Skip(p * perPage).Take(perPage).ToList(), dots("PageWidth"), h, dots("MarginLeft"), top)
+                EmfText.Write(s, lines.Skip(p * perPage).Take(perPage).ToList(), dots("PageWidth"), h, dots("MarginLeft"), top, dots("MarginRight"))
             Next
             warnings = New Warning() {}
         End Sub
@@ -72,19 +72,21 @@ Namespace Microsoft.Reporting.WinForms
     Friend Module EmfText
         Public Const Dpi As Integer = 600, FontSize As Single = 10 * Dpi / 72.0F, LineHeight As Integer = CInt(FontSize * 1.5)
 
-        Public Sub Write(ByVal s As Stream, ByVal lines As List(Of String), ByVal w As Integer, ByVal h As Integer, ByVal left As Integer, ByVal top As Integer)
+        Public Sub Write(ByVal s As Stream, ByVal lines As List(Of String), ByVal w As Integer, ByVal h As Integer, ByVal left As Integer, ByVal top As Integer, ByVal right As Integer)
             Dim recs As New MemoryStream, r As New BinaryWriter(recs), count As Integer = 0
             Rec(r, count, 37, &H80000008)  ' SELECTOBJECT NULL_PEN (stock objects only: Mono plays no more than one created one)
             For i As Integer = 0 To lines.Count - 1
                 Using gp As New GraphicsPath
                     gp.AddString(lines(i), FontFamily.GenericSansSerif, 0, FontSize, New PointF(left, top + i * LineHeight), StringFormat.GenericTypographic)
                     gp.Flatten()
+                    If gp.PointCount = 0 Then Continue For
                     ' Split into contours; fill them largest first: outer ones (turning the way the largest does) black, holes white.
                     Dim pts As PointF() = gp.PathPoints, types As Byte() = gp.PathTypes, polys As New List(Of PointF())
                     Dim start As Integer = 0
                     For j As Integer = 1 To pts.Length
                         If j < pts.Length AndAlso (types(j) And 7) <> 0 Then Continue For
-                        If j - start > 2 Then polys.Add(pts.Skip(start).Take(j - start).ToArray())
+                        Dim poly As PointF() = pts.Skip(start).Take(j - start).ToArray()
+                        If poly.Length > 2 AndAlso poly.All(Function(q) q.X < w - right) Then polys.Add(poly)   ' text past the right margin is left out
                         start = j
                     Next
                     If polys.Count = 0 Then Continue For

@@ -1,0 +1,74 @@
+Imports System.Threading
+''' <summary>
+''' Sets the program up as MainMod.mainBin does (crypto parameters, paths, language, Bin settings,
+''' local settings) on a fresh copy of the empty database, and answers message boxes.
+''' </summary>
+Public Module TestEnv
+    Private Ready As Boolean = False
+    Public ReadOnly Property Root As String
+        Get
+            Return Application.StartupPath
+        End Get
+    End Property
+
+    Public Sub Init()
+        If Ready Then Return
+        Ready = True
+        ' The program reads and writes under Application.StartupPath, which under the test host is
+        ' the host's folder: lay the data files that the build puts next to the exe there, with a
+        ' fresh empty database.
+        Dim built As String = AppDomain.CurrentDomain.BaseDirectory
+        If Directory.Exists(Path.Combine(Root, "User")) Then Directory.Delete(Path.Combine(Root, "User"), True)
+        For Each eDir As String In {"Language", "Bin", "User"}
+            FileIO.FileSystem.CopyDirectory(Path.Combine(built, eDir), Path.Combine(Root, eDir), True)
+        Next
+        Settings.AscRijndael.KeyBits = 128
+        Settings.AscRijndael.BlockBits = 128
+        Settings.AscRijndael.PassWord = "YOUR_ENCRYPTION_PASSWORD"
+        Settings.SoftFilePath.BinSettingsXml = Root & "\Bin\Settings.xml"
+        Settings.SoftLanguage.StartupPath = Root & "\Language\DayAccount\"
+        Settings.SoftLanguage.DefaultIniPath = Root & "\Language\DefaultLanguage.ini"
+        SysLanguageNet.GetLanguageWords(Settings.SoftLanguage.StartupPath, SysLanguageNet.SoftLanguageDefaultFilePath(), 0)
+        Settings.SoftBinSettingsFileLoad()
+        ' A local database choice, written as myDataBase saves it.
+        Directory.CreateDirectory(Path.Combine(Root, "User", "DayAccount"))
+        SysFile.SaveOverlayIni(Root & "\User\DayAccount\DataBase.dx", SysNet.AscxEncrypt("[DataBase]" & vbNewLine & "DBType=0" & vbNewLine))
+        Settings.SoftUserDataBaseFileLoad()
+        Settings.SoftLocationSetting.File.File = Root & "\User\DayAccount\Setting.dx"
+        Settings.SoftLocationSettingLoad()
+        ConnMod.ConnOpen(1)
+    End Sub
+
+    ''' <summary>Runs body while every message box that opens is answered with the button whose text starts with answer (or the first one).</summary>
+    Public Function Answering(ByVal answer As String, ByVal body As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If f.GetType.Name = "MessageBoxForm" Then
+                                       seen.Add(f.Text & "|" & AllText(f))
+                                       Dim btn As Button = Nothing
+                                       For Each c As Control In f.Controls
+                                           If TypeOf c Is Button AndAlso (btn Is Nothing OrElse c.Text.StartsWith(answer)) Then btn = c
+                                       Next
+                                       If btn IsNot Nothing Then btn.PerformClick() Else f.Close()
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            body()
+        Finally
+            t.Stop()
+        End Try
+        Return seen
+    End Function
+    Private Function AllText(ByVal f As Control) As String
+        Dim s As String = ""
+        For Each c As Control In f.Controls
+            s &= c.Text & " "
+        Next
+        Return s
+    End Function
+End Module
