@@ -372,7 +372,7 @@ Public Class AccAcc
             ' Rows are limited to the logged-in PassID. OnTrem1 is placed in the first join's ON
             ' clause and OnTrem2 in the second. Both are inner joins, so these conditions drop
             ' rows just as a WHERE would. Newest LastTime comes first.
-            rsAccAcc = DataPageList("((AccAcc inner join AccUser On AccAcc.UserID=AccUser.UserID And AccAcc.PassId='" + SysPublic.SafeRequest(LoginUser.PassID, 1, 0) + "' " + OnTrem1 + ") inner join AccBox On AccBox.BoxKey=AccAcc.BoxKey " + OnTrem2 + " )", "AccAcc.Id", FieldsList, ePageSize, SysPublic.BitValue(ePage), QTrem, "", "AccAcc.LastTime Desc", 0, 0)
+            rsAccAcc = DataPageList("((AccAcc inner join AccUser On AccAcc.UserID=AccUser.UserID And AccAcc.PassId='" + SysPublic.SafeRequest(LoginUser.PassID, 1, 0) + "' " + OnTrem1 + ") inner join AccBox On AccBox.BoxKey=AccAcc.BoxKey " + OnTrem2 + " )", "AccAcc.Id", FieldsList, ePageSize, SysPublic.BitValue(ePage), QTrem, "", "AccAcc.LastTime Desc", 0, toViewListView)
             If IsArray(rsAccAcc) Then
                 ' rsAccAcc is indexed (field, row). The field index is the position of a name in
                 ' FieldsList, found by ArrIndex. Any name read below must appear in FieldsList

@@ -33,6 +33,9 @@ Public Class AccAccInfo
             MsgBox(SysLanguageNet.GetLanguageData("text", "/Root/sPbcOpn/sData/Save.Data.Err"), MsgBoxStyle.OkOnly, SysLanguageNet.GetLanguageData("t", "/Root/sPbcOpn/sData/Save.Data.Err"))
         End If
     End Sub
-
+    ' As in the other edit form, AccAccRowUpd, 重置 leaves without saving.
+    Private Sub resetExit_Click(sender As Object, e As EventArgs) Handles resetExit.Click
+        Me.Close()
+    End Sub
 
 End Class

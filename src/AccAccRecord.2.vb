@@ -15,6 +15,7 @@ Partial Public Class AccAccRecord
             With thisSpaceFrm
                 .Text = SysLanguageNet.GetLanguageData("frmTUpdate", "/Root/sFrm/AccRow")
                 .Tag = frmSpaceName
+                .MdiParent = sFrame
                 .Show()
                 .BringToFront()
             End With
@@ -100,6 +101,7 @@ Partial Public Class AccAccRecord
                 .Tag = strFrmName
                 .memoaddRowType = addRowType
                 .memoIdArr = sltIds
+                .MdiParent = sFrame
                 .Show()
                 .loadListView()
                 .BringToFront()
@@ -198,6 +200,7 @@ Partial Public Class AccAccRecord
                 .fromFrmTag = Me.Tag
                 .Text = MenuBtnReport.Text
                 .Tag = strFrmName
+                .MdiParent = sFrame
                 .Show()
                 .BringToFront()
             End With

@@ -221,8 +221,8 @@ Public Class AccAccRowReport
             Dim paraArr(15) As Microsoft.Reporting.WinForms.ReportParameter, ReportTitle As String
             ReportTitle = SysLanguageNet.GetLanguageData("ReportTitle", "/Root/sFrm/AccRow")
             paraArr(0) = New Microsoft.Reporting.WinForms.ReportParameter("ReportTitle", ReportTitle)
-            paraArr(1) = New Microsoft.Reporting.WinForms.ReportParameter("DateStart", CStr(Now))
-            paraArr(2) = New Microsoft.Reporting.WinForms.ReportParameter("DateEnd", CStr(Now))
+            paraArr(1) = New Microsoft.Reporting.WinForms.ReportParameter("DateStart", CStr(fromFrm.DateTimeBegin.Value))
+            paraArr(2) = New Microsoft.Reporting.WinForms.ReportParameter("DateEnd", CStr(fromFrm.DateTimeEnd.Value))
             paraArr(3) = New Microsoft.Reporting.WinForms.ReportParameter("BoxTitle", BoxTitle)
             paraArr(4) = New Microsoft.Reporting.WinForms.ReportParameter("cueTitle", cueTitle)
             paraArr(5) = New Microsoft.Reporting.WinForms.ReportParameter("subjectTitle", subjectTitle)

@@ -139,6 +139,7 @@ Public Class AccAccType
                     .Text = AccBoxTitle
                     .Tag = strFrmID
                     .AccBoxKey = AccBoxKey
+                    .MdiParent = sFrame
                     .Show()
                     .BringToFront()
                 End With

@@ -120,7 +120,6 @@ Public Class AccBank
                     ' columns can be read here.
                     Dim Id As Long = SysPublic.BitValue(rs(SysPublic.ArrIndex(FS, "Id"), i).ToString)
                     Dim Key As String = SysPublic.ClearNullValue(rs(SysPublic.ArrIndex(FS, "BankKey"), i))
-                    Dim [Type] As String = SysPublic.ClearNullValue(rs(SysPublic.ArrIndex(FS, "Type"), i).ToString)
                     Dim Title As String = SysPublic.ClearNullValue(rs(SysPublic.ArrIndex(FS, "Title"), i))
                     Dim Remark As String = SysPublic.xLeft(SysPublic.ClearNullValue(rs(SysPublic.ArrIndex(FS, "Remark"), i)), 100)
                     Dim IsSSE As String = SysPublic.ClearNullValue(rs(SysPublic.ArrIndex(FS, "IsSSE"), i).ToString)
@@ -246,6 +245,7 @@ Public Class AccBank
                 With oneSpace
                     .Text = GetLanguageData("frmTUpdate", "/Root/sFrm/AccBank")
                     .Tag = FrmName
+                    .MdiParent = sFrame
                     .Show()
                     .BringToFront()
                 End With

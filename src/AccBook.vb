@@ -107,7 +107,7 @@ Public Class AccBook
                             DirPath = Application.StartupPath & cnlKey
                             If SysPublic.FileIsExist(DirPath) Then
                                 Dim img As Image
-                                img = Image.FromFile(DirPath)
+                                img = Image.FromFile(DirPath.Replace("\", IO.Path.DirectorySeparatorChar))
                                 ' Registered under the item's own key so that ImageKey resolves to
                                 ' this picture.
                                 ImageList1.Images.Add(key, img)
@@ -190,6 +190,7 @@ Public Class AccBook
                 With spaceFrm
                     .Text = SysLanguageNet.GetLanguageData("frmTManage", "/Root/sFrm/AccBox/AccBook/UpdSpace")
                     .Tag = FrmBool
+                    .MdiParent = sFrame
                     .Show()
                     .BringToFront()
                 End With

@@ -140,6 +140,7 @@ Public Class AccCourse
                 With SpaceFrm
                     .Text = SysLanguageNet.GetLanguageData("frmTUpdate", "/Root/sFrm/AccCue")
                     .Tag = SpaceName
+                    .MdiParent = sFrame
                     .Show()
                     .BringToFront()
                 End With

@@ -244,6 +244,7 @@ Public Class AccType
             With FrmTmp
                 .Text = SysLanguageNet.GetLanguageData("frmTManage", "/Root/sFrm/AccType/UpdSpace")
                 .Tag = tFrmKey
+                .MdiParent = sFrame
                 .Show()
                 .BringToFront()
             End With

@@ -86,13 +86,13 @@ Public Class AccTypeAnalyse
                     AccHowType = " AccType.Type='OutC' "
                 Case "handler"
                     FieldKey = "handlerkey"
-                    AccHowType = " AccType.Type='handler' "
+                    AccHowType = " AccType.Type='Handler' "
                 Case "paytype"
                     FieldKey = "payTypekey"
                     AccHowType = " AccType.Type='payType' "
                 Case "voucher"
                     FieldKey = "voucherkey"
-                    AccHowType = " AccType.Type='voucher' "
+                    AccHowType = " AccType.Type='Voucher' "
             End Select
             Dim seriesName As String = "daySpline"
             Dim SeriesAccUserX1 As New System.Windows.Forms.DataVisualization.Charting.Series(seriesName)

@@ -127,7 +127,7 @@ Public Class AccWaring
                 ' Opens the customer management screen first so FrmFind can locate it.
                 sFrame.AccCCTSpaceBin("UserManage", True)
                 Dim FrmObj As Object
-                FrmObj = SysFrm.FrmFind("Frm_UserManage", CyteVelSysPublicNet.FormClass.checkTypeEnum.Name)
+                FrmObj = SysFrm.FrmFind("Frm_UserManage", CyteVelSysPublicNet.FormClass.checkTypeEnum.Tag)
 
                 ' The search type is set to UserID before the keyword is filled in and the search
                 ' is clicked.
@@ -135,7 +135,7 @@ Public Class AccWaring
                 FrmObj.txtKeyWords.Text = MyStr '搜索编号
                 FrmObj.btnSearch.PerformClick()
                 FrmObj = Nothing
-                SysFrm.FrmBringToFront("Frm_UserManage", CyteVelSysPublicNet.FormClass.checkTypeEnum.Name)
+                SysFrm.FrmBringToFront("Frm_UserManage", CyteVelSysPublicNet.FormClass.checkTypeEnum.Tag)
 
             End If
         Next

@@ -465,7 +465,7 @@ Hell:
                 nRows1 = Int(Page) * Int(PageSize)                 '起始记录
                 nRows2 = Int(PageSize)                             '每页行数
 
-                SqlText = "Select " & SltFields & " From " & TabName & " " & IIf(SysPublic.IsBlank(TermStr), "", " Where " & TermStr) & IIf(SysPublic.IsBlank(GroupStr), "", " Group By  " & GroupStr) & " Order By " & OrderStr & " limit " & nRows1 & "," & nRows2
+                SqlText = "Select " & SltFields & " From " & TabName & " " & IIf(SysPublic.IsBlank(TermStr), "", " Where " & TermStr) & IIf(SysPublic.IsBlank(GroupStr), "", " Group By  " & GroupStr) & " Order By " & OrderStr & IIf(toViewListView = 1, "", " limit " & nRows1 & "," & nRows2)
 
                 Return LocalConn.SqliteGetRSToArray(SqlText)
             Case "1"

@@ -54,7 +54,9 @@ Public Class LockSafeCheck
 
     Private Sub Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         sFrame.Opacity = 0
-        sFrame.ShowInTaskbar = False
+        ' Hidden, not only made clear: without a compositor Mono shows a window at any opacity, and a
+        ' ShowInTaskbar change makes it build the main window anew above this box. LocksFrame shows it again.
+        sFrame.Hide()
 
         LoadFrmLanguage()
     End Sub

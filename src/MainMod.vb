@@ -6,6 +6,7 @@ Module MainMod
         mainBin()
     End Sub
     Public Sub mainBin(Optional ByVal runType As Integer = 0)
+        SoftCultureSet()
         LoadSoft.ProgressBar.Visible = False
         LoadSoft.lblVersion.Text = "Please Wait"
         LoadSoft.Show()
@@ -62,6 +63,18 @@ Module MainMod
         Next
         Application.DoEvents()
         RunBin(strWD, runType)
+    End Sub
+    ''' <summary>
+    ''' Dates go into the local database as text in the culture's short date and long time
+    ''' patterns (Now() joined into SQL, ToShortDateString...). Zero-padded year/month/day and a
+    ''' 24-hour time make that text sort as the dates do, so Between, >= and Order By on AccDay,
+    ''' AddTime and LastTime give the right rows: 2026/09/30 09:05:00 &lt; 2026/10/01 10:00:00.
+    ''' </summary>
+    Public Sub SoftCultureSet()
+        Dim eCul As System.Globalization.CultureInfo = CType(System.Globalization.CultureInfo.CurrentCulture.Clone(), System.Globalization.CultureInfo)
+        eCul.DateTimeFormat.ShortDatePattern = "yyyy/MM/dd"
+        eCul.DateTimeFormat.LongTimePattern = "HH:mm:ss"
+        System.Threading.Thread.CurrentThread.CurrentCulture = eCul
     End Sub
     Public Sub RunBin(ByVal ComStrOpen As String, Optional ByVal runType As Integer = 0)
         With SysLoad
@@ -270,6 +283,7 @@ Module MainMod
             With objF
                 .Text = GetLanguageData("frmTManage", "/Root/sFrm/AccRow")
                 .Tag = strFrmName
+                .MdiParent = sFrame
                 .Show()
                 ' The default range runs from DayInterval days before today to the start of
                 ' tomorrow, so all of today is included. Example: with DayInterval 30 the list
@@ -718,6 +732,7 @@ Module MainMod
                     .Tag = strFrmName
                     .memoaddRowType = addRowType
                     .toClientUser = toClientUser
+                    .MdiParent = sFrame
                     .Show()
                     .loadListView()
                     .BringToFront()
@@ -749,7 +764,7 @@ Module MainMod
                         ' A row is listed when either outstanding difference exceeds
                         ' AccWaringNumb. Example: with a limit of 500, ysMoney 1200 and sMoney 600
                         ' give 600 > 500, so the row is listed.
-                        AccWaringRs = .loadListView(.ListView1, " AccAcc.ysMoney - AccAcc.sMoney>" & UserSoftFn.AccWaringNumb & " Or " & "AccAcc.yzMoney - AccAcc.zMoney>" & UserSoftFn.AccWaringNumb & " ", "", "", "AccAcc.nowYsMoney Desc,AccAcc.nowYzMoney Desc", 0, 0, 0)
+                        AccWaringRs = .loadListView(.ListView1, " (AccAcc.ysMoney - AccAcc.sMoney>" & UserSoftFn.AccWaringNumb & " Or " & "AccAcc.yzMoney - AccAcc.zMoney>" & UserSoftFn.AccWaringNumb & ") ", "", "", "AccAcc.nowYsMoney Desc,AccAcc.nowYzMoney Desc", 0, 0, 0)
                 End Select
                 If AccWaringRs = True Then
                     .Opacity = 0 '透明

@@ -39,7 +39,7 @@ Public Class MemberLogin
                 LoginUser.PetName = RsRows(SysPublic.ArrIndex(ArrData, "PetName"), 0).ToString
                 LoginUser.IDCardName = RsRows(SysPublic.ArrIndex(ArrData, "IDCardName"), 0).ToString
                 LoginUser.UserFace = RsRows(SysPublic.ArrIndex(ArrData, "UserFace"), 0).ToString
-                LoginUser.Birthday = SysPublic.DateValue(SysPublic.BitValue(RsRows(SysPublic.ArrIndex(ArrData, "Birthday"), 0)))
+                LoginUser.Birthday = SysPublic.DateValue(RsRows(SysPublic.ArrIndex(ArrData, "Birthday"), 0).ToString)
                 LoginUser.VipGrade = SysPublic.BitValue(RsRows(SysPublic.ArrIndex(ArrData, "VipGrade"), 0).ToString)
                 LoginUser.VipEnd = SysPublic.DateValue(RsRows(SysPublic.ArrIndex(ArrData, "VipEnd"), 0).ToString)
                 LoginUser.Signature = RsRows(SysPublic.ArrIndex(ArrData, "Signature"), 0).ToString

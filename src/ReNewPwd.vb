@@ -29,6 +29,7 @@ Public Class ReNewPwd
             If UPassWord = PwdOld Then
                 If PostRsRows("Update UserPass Set PassWord='" & NewPwd & "' Where PassID='" & CStr(LoginUser.PassID) & "'") <> 0 Then
                     MsgBox(GetLanguageData("text", "/Root/sFrm/UserPass/Msg/Save.Ok.Pwd"), MsgBoxStyle.OkOnly, GetLanguageData("t", "/Root/sFrm/UserPass/Msg/Save.Ok.Pwd"))
+                    LoginUser.PassWord = NewPwd
                     Me.Close()
                     LogSaveData("Safe.UserPass.ReNewPwd", "Safe.UserPass.ReNewPwd", "", Now)
                 Else

@@ -19,6 +19,8 @@ Public Class RowXSpace
 
     Private Sub AccTypeUpdSpace_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         sysNet.FormEffect(Me, "in", SoftLocationSetting.FrmEffect)
+        ' Under Mono, ShowDialog disables every other open form, the hosted "add" form included.
+        For Each eFrm As Control In PictureBox1.Controls : eFrm.Enabled = True : Next
     End Sub
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' The refresh must run before Dispose, because it reads the fields this form stored in
@@ -269,7 +271,7 @@ Public Class RowXSpace
             Case LCase("HandlerAdd")
                 lParentFrm.txthandlerKey.Items.Clear()
                 eFrm.txthandlerKey.Items.Clear()
-                AccBox.loadKeyList("Select {$SltField} From AccType Where Type='handler' And PassId='" & sysPublic.SafeRequest(LoginUser.PassID, 1, 0) & "' order by LastTime Desc",
+                AccBox.loadKeyList("Select {$SltField} From AccType Where Type='Handler' And PassId='" & sysPublic.SafeRequest(LoginUser.PassID, 1, 0) & "' order by LastTime Desc",
                                    "TypeKey,Title",
                                    lParentFrm.txthandlerKey)
                 lCopyListCls.CopyHandlerList(lParentFrm, eFrm)
@@ -284,7 +286,7 @@ Public Class RowXSpace
             Case LCase("VoucherAdd")
                 lParentFrm.txtvoucherKey.Items.Clear()
                 eFrm.txtvoucherKey.Items.Clear()
-                AccBox.loadKeyList("Select {$SltField} From AccType Where Type='voucher' And PassId='" & sysPublic.SafeRequest(LoginUser.PassID, 1, 0) & "' order by LastTime Desc",
+                AccBox.loadKeyList("Select {$SltField} From AccType Where Type='Voucher' And PassId='" & sysPublic.SafeRequest(LoginUser.PassID, 1, 0) & "' order by LastTime Desc",
                                    "TypeKey,Title",
                                    lParentFrm.txtvoucherKey)
                 lCopyListCls.CopyVoucherList(lParentFrm, eFrm)

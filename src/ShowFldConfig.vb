@@ -163,8 +163,8 @@ Public Class ShowFldConfig
         UserSoftConfigLoad()
 
         MsgBox(GetLanguageData("text", "/Root/sFrm/ShowFldConf/Msg.Frm/Save.Ok"), , GetLanguageData("t", "/Root/sFrm/ShowFldConf/Msg.Frm/Save.Ok"))
-        ' Only hides the form; closing it disposes it.
-        Me.Hide()
+        ' Closed, not hidden: Mono keeps a hidden modal dialog's loop running. Closing disposes it.
+        Me.Close()
 
     End Sub
 

@@ -88,7 +88,6 @@ Partial Class SysOther
         Me.txtAutoSafeTime.Name = "txtAutoSafeTime"
         Me.txtAutoSafeTime.Size = New System.Drawing.Size(52, 21)
         Me.txtAutoSafeTime.TabIndex = 26
-        Me.txtAutoSafeTime.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txtAutoSafeTime.Value = New Decimal(New Integer() {30, 0, 0, 0})
         '
         'txtAutoSafeTimeUnit
@@ -215,7 +214,6 @@ Partial Class SysOther
         Me.AutoDelDayTxt.Name = "AutoDelDayTxt"
         Me.AutoDelDayTxt.Size = New System.Drawing.Size(56, 21)
         Me.AutoDelDayTxt.TabIndex = 27
-        Me.AutoDelDayTxt.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.AutoDelDayTxt.Value = New Decimal(New Integer() {90, 0, 0, 0})
         '
         'AutoDelDayExp

@@ -220,7 +220,7 @@ Public Class UserManage
             Dim sqlFld As String = "Id,RowGUID,GUserID,PassID,UserID,Sex,IsSSE,UserStar,Birthday,PetName,UserFace,sTips,IDCardName,UserMail,UserMobile,UserTel,UserFax,UserQQ,UserWangWang,Address,UnitPrice,AddTime,LastTime,Remark,SysRemark"
             Dim arrField() As String = Split(sqlFld, ",")
             'api分页原生态读取。
-            Dim dataList = DataPageList("AccUser", "UserID", sqlFld, ePageSize, SysPublic.BitValue(ePage), "PassId='" & SysPublic.SafeRequest(Settings.LoginUser.PassID, 1, 0) & "'" & QTrem, "", "LastTime Desc", 0, 0)
+            Dim dataList = DataPageList("AccUser", "UserID", sqlFld, ePageSize, SysPublic.BitValue(ePage), "PassId='" & SysPublic.SafeRequest(Settings.LoginUser.PassID, 1, 0) & "'" & QTrem, "", "LastTime Desc", 0, toViewListView)
             If IsArray(dataList) Then
                 Dim ubx = UBound(dataList, 2)
                 Dim intI = 0
@@ -398,7 +398,7 @@ Public Class UserManage
                             Dim isFaceFile As String '文件名
                             isFaceFile = Application.StartupPath & temp_UserFace
                             If SysPublic.FileIsExist(CObj(isFaceFile)) = True Then '文件存在
-                                Dim bigimg As Image = Image.FromFile(isFaceFile)
+                                Dim bigimg As Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(isFaceFile)))
                                 img.Images.Add("img" & UserID, bigimg)
                                 lvItem.ImageKey = "img" & UserID
                             End If
@@ -471,6 +471,7 @@ Public Class UserManage
                 With frmObj
                     .Text = SysLanguageNet.GetLanguageData("frmTUpdate", "/Root/sFrm/AccUser")
                     .Tag = ssform
+                    .MdiParent = sFrame
                     .Show()
                     .BringToFront()
                 End With

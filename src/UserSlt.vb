@@ -95,7 +95,7 @@ Public Class UserSlt
 
             End With
         End If
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK ' ends ShowDialog; under Mono a Hide() here leaves the other windows disabled
     End Sub
     Private Sub txtPage_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPage.KeyPress
         '只能输入数字，小数点，退格键

@@ -133,7 +133,7 @@ Public Class UserUpd
             txtPetName.Text = Trim(SysPublic.ClearNullValue(Ri(SysPublic.ArrIndex(ColNum, "PetName"), 0)))
             txtUserStar.Text = Trim(SysPublic.ClearNullValue(Ri(SysPublic.ArrIndex(ColNum, "UserStar"), 0).tostring))
 
-            txtBirthday.Text = Trim(SysPublic.ClearNullValue(Ri(SysPublic.ArrIndex(ColNum, "Birthday"), 0)))
+            txtBirthday.Value = CDate(Trim(SysPublic.ClearNullValue(Ri(SysPublic.ArrIndex(ColNum, "Birthday"), 0))))
             txtUserFace.Text = Trim(SysPublic.ClearNullValue(Ri(SysPublic.ArrIndex(ColNum, "UserFace"), 0)))
             txtUserFaceOld.Text = Trim(SysPublic.ClearNullValue(Ri(SysPublic.ArrIndex(ColNum, "UserFace"), 0)))
             Dim sTips = Trim(SysPublic.ClearNullValue(Ri(SysPublic.ArrIndex(ColNum, "sTips"), 0)))

@@ -13,7 +13,7 @@ Public Class dataSafe
         Dim objData As Object = GetRsRows(Sql)
 
         If IsArray(objData) = True Then
-            Dim sseOpen As Integer = SysPublic.BitValue(objData(SysPublic.ArrIndex(Rows, "IsSSE"), 0).ToString)
+            Dim sseOpen As Integer = SysPublic.BitValue(objData(SysPublic.ArrIndex(Rows, "sseOpen"), 0).ToString)
             Dim sseKey As String = Trim(SysPublic.ClearNullValue(objData(SysPublic.ArrIndex(Rows, "sseKey"), 0).ToString))
             Dim sseCheckKey As String = Trim(SysPublic.ClearNullValue(objData(SysPublic.ArrIndex(Rows, "sseCheckKey"), 0).ToString))
 

@@ -126,7 +126,6 @@ Partial Class myData
         '
         'txtBirthday
         '
-        Me.txtBirthday.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.txtBirthday.Location = New System.Drawing.Point(99, 111)
         Me.txtBirthday.Name = "txtBirthday"
         Me.txtBirthday.Size = New System.Drawing.Size(169, 21)

@@ -10,7 +10,7 @@ Public Class myData
         sFrame.AddPageTabItem(Tag, Text)
         txtPassID.Text = LoginUser.PassID
         txtPetName.Text = LoginUser.PetName
-        txtBirthday.Text = IIf(LoginUser.Birthday = CDate("1599-1-1 0:00:00"), "1753-1-1", LoginUser.Birthday)
+        txtBirthday.Value = IIf(LoginUser.Birthday = CDate("1599-1-1 0:00:00"), "1753-1-1", LoginUser.Birthday)
         Select Case SysPublic.BitValue(LoginUser.Sex)
             Case -1
                 txtSexunknow.Checked = True
@@ -132,6 +132,13 @@ Public Class myData
         Me.Close()
     End Sub
 #End Region
+
+    Private Sub LabelFaceBrowse_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LabelFaceBrowse.LinkClicked
+        Dim UserAddIco As Array = UserAdd.sltIco()
+        If SysPublic.IsBlank(UserAddIco(0)) Then Exit Sub
+        txtUserFace.Text = UserAddIco(0)
+        txtUserFace.Tag = UserAddIco(1)
+    End Sub
 
 #Region "btnSave Click"
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click

@@ -132,6 +132,8 @@ Public Class myDataBase
         Select Case OpenFromFrm
             ' Any close of a window opened from "/config" ends the program, Cancel included.
             Case "/config"
+                ' ExitApp's Application.Exit raises this Closing again; cleared so it exits once.
+                OpenFromFrm = ""
                 ExitApp()    '退出程序
         End Select
     End Sub

@@ -67,6 +67,7 @@ Partial Public Class sFrame
                 .Tag = eFrmName
                 .AccBoxKey = eKey '初次加载窗口的时候，先将对应的记录加载进来
                 .AccWorkSpace("AccBoxAnalyse")
+                .MdiParent = Me
                 .Show()
                 .BringToFront()
             End With
@@ -91,6 +92,7 @@ Partial Public Class sFrame
             With New AccBoxAdd
                 .Text = GetLanguageData("frmTAdd", "/Root/sFrm/AccBox")
                 .Tag = eFrmName
+                .MdiParent = Me
                 .Show()
                 .BringToFront()
             End With
@@ -120,6 +122,7 @@ Partial Public Class sFrame
             With New AccCourse
                 .Text = GetLanguageData("frmTManage", "/Root/sFrm/AccCue")
                 .Tag = eFrmName
+                .MdiParent = Me
                 .Show()
                 .BringToFront()
             End With
@@ -136,6 +139,7 @@ Partial Public Class sFrame
                 ' requested page rather than only raised.
                 .Text = GetLanguageData("Caption", "/Root/sFrm/AccType") ' "记账会计科目管理"
                 .Tag = eFrmName
+                .MdiParent = Me
                 .Show()
                 '打开指定的页面
                 .AccWorkSpace(eKey)
@@ -198,6 +202,7 @@ Partial Public Class sFrame
                 ' Empty strings mean no preset book and no preset operation type.
                 .memoIdArr = ""     '设置直接插入时的账本ID默认值
                 .memoaddRowType = ""    '设置直接添加或者减少的时候的操作类型，时间推移 MoveTime，添加一笔数据 AddRow
+                .MdiParent = Me
                 .Show()
                 .BringToFront()
                 ' The list is loaded after Show, and it is reloaded when the window already
@@ -232,6 +237,7 @@ Partial Public Class sFrame
             With New AccCCTSpace
                 .Text = GetLanguageData("Caption", "/Root/sFrm/AccCCT") ' "记账会计科目管理"
                 .Tag = eFrmName
+                .MdiParent = Me
                 .Show()
                 '打开指定的页面
                 .AccCCTWorkSpace(eKey, notAutoLoadData)
@@ -255,6 +261,7 @@ Partial Public Class sFrame
             With New UserPassLog
                 .Text = GetLanguageData("frmTManage", "/Root/sFrm/PassLog")
                 .Tag = eFrmName
+                .MdiParent = Me
                 .Show()
                 ' The search runs only when the window is first created with AutoLoadData equal to
                 ' 1. An open window is just raised.
@@ -274,6 +281,7 @@ Partial Public Class sFrame
             With New AccAccRecord
                 .Text = GetLanguageData("frmTManage", "/Root/sFrm/AccRow")
                 .Tag = eFrmName
+                .MdiParent = Me
                 .Show()
                 If UserSoftSettings.AutoLoadData = 1 Then
                     .btnSearch.PerformClick()
@@ -291,6 +299,7 @@ Partial Public Class sFrame
             With New AccAcc
                 .Text = GetLanguageData("frmTManage", "/Root/sFrm/AccAcc") ' "账户管理"
                 .Tag = eFrmName
+                .MdiParent = Me
                 .Show()
                 If UserSoftSettings.AutoLoadData = 1 Then
                     .btnSearch.PerformClick()
@@ -311,6 +320,7 @@ Partial Public Class sFrame
     End Sub
     '财富总结管理
     Private Sub HeadMenuSummary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HeadMenuSummary.Click
+        Summary.MdiParent = Me
         Summary.Show()
         Summary.Focus()
     End Sub
@@ -396,6 +406,7 @@ Partial Public Class sFrame
             With New myData
                 .Text = GetLanguageData("frmTUpdate", "/Root/sFrm/UserPass")
                 .Tag = eFrmName
+                .MdiParent = Me
                 .Show()
                 .BringToFront()
             End With
@@ -411,7 +422,7 @@ Partial Public Class sFrame
         eFileDir = IO.Directory.GetFiles(SoftLanguage.StartupPath, "*.Language") ' 取文件夹下的所有文件名(含路径)
         If eFileDir.Length > 0 Then
             For I = 0 To eFileDir.Length - 1
-                Dim eLanguageFileLast As String : eLanguageFileLast = eFileDir(I).Substring(Len(SoftLanguage.StartupPath))
+                Dim eLanguageFileLast As String : eLanguageFileLast = IO.Path.GetFileName(eFileDir(I))
                 Dim LanguageInfo As Object = CreateXmlDoc()
                 LanguageInfo.async = False
 
@@ -481,6 +492,7 @@ Partial Public Class sFrame
                 .Tag = eFrmName
                 .LanguageFile.Text = LanguageFilePath.ToString()
                 .LanguageTxt.Text = LanguageFileWord.ToString
+                .MdiParent = Me
                 .Show()
             End With
         Else
@@ -560,6 +572,10 @@ Partial Public Class sFrame
     End Sub
     '软件欢迎屏
     Private Sub HelpMenuSoftWelcome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpMenuSoftWelcome.Click
+        ' Children join the main window before Show: a child that joins only in its Load gets its window
+        ' made anew inside that Load under Mono, which runs Load twice, leaves a dead window behind and
+        ' hangs when a child is maximised. Its Load then sets the same parent again, which does nothing.
+        Welcome.MdiParent = Me
         Welcome.Show()
         Welcome.Focus()
     End Sub

@@ -18,6 +18,7 @@ Partial Public Class sFrame
     Private Sub HeadMenuSafeBackup_Click(sender As Object, e As EventArgs) Handles HeadMenuSafeBackup.Click
         ' My.Forms gives the default instance, so repeated clicks reuse one backup window.
         Dim frm As Backup = My.Forms.Backup
+        frm.MdiParent = Me
         frm.Show()
         frm.Focus()
         frm = Nothing
@@ -39,6 +40,7 @@ Partial Public Class sFrame
                 ' The tag must match the one FrmIsOpen searches for, or each click opens another
                 ' clean-up window.
                 .Tag = tag
+                .MdiParent = Me
                 .Show()
                 .loadListView()
             End With

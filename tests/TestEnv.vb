@@ -1,4 +1,6 @@
 Imports System.Threading
+' The program keeps its state in modules: test classes run one after another.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
 ''' <summary>
 ''' Sets the program up as MainMod.mainBin does (crypto parameters, paths, language, Bin settings,
 ''' local settings) on a fresh copy of the empty database, and answers message boxes.
@@ -22,6 +24,7 @@ Public Module TestEnv
         For Each eDir As String In {"Language", "Bin", "User"}
             FileIO.FileSystem.CopyDirectory(Path.Combine(built, eDir), Path.Combine(Root, eDir), True)
         Next
+        MainMod.SoftCultureSet()
         Settings.AscRijndael.KeyBits = 128
         Settings.AscRijndael.BlockBits = 128
         Settings.AscRijndael.PassWord = "YOUR_ENCRYPTION_PASSWORD"

@@ -11,8 +11,8 @@
 --
 -- Date defaults: a column the code reads but an insert leaves out (AddTime, LastTime, ...) gets the
 -- current local time in the text form that Now() has when it is joined into SQL under the program's
--- culture zh-CN: "yyyy/M/d H:mm:ss" (checked under Mono: 2024/3/5 9:07:03). strftime pads month, day
--- and hour with a zero, so those three parts are taken through +0 to drop it.
+-- culture zh-CN with the zero-padded patterns MainMod.SoftCultureSet gives it: "yyyy/MM/dd HH:mm:ss"
+-- (2024/03/05 09:07:03), text that sorts and compares in date order.
 -- Money and flag columns that an insert leaves out but the code adds to, sums or compares default to 0.
 
 CREATE TABLE UserPass (
@@ -39,21 +39,21 @@ CREATE TABLE UserPass (
   UserFace TEXT,
   Birthday TEXT,
   VipGrade INTEGER DEFAULT 0,
-  VipEnd TEXT DEFAULT (strftime('%Y','now','localtime') || '/' || (strftime('%m','now','localtime') + 0) || '/' || (strftime('%d','now','localtime') + 0) || ' ' || (strftime('%H','now','localtime') + 0) || strftime(':%M:%S','now','localtime')),
+  VipEnd TEXT DEFAULT (strftime('%Y/%m/%d %H:%M:%S','now','localtime')),
   Signature TEXT,
   UserMoney REAL DEFAULT 0,
   UserWangWang TEXT,
   Address TEXT,
   SoftSetting TEXT,
   RegIp TEXT,
-  RegTime TEXT DEFAULT (strftime('%Y','now','localtime') || '/' || (strftime('%m','now','localtime') + 0) || '/' || (strftime('%d','now','localtime') + 0) || ' ' || (strftime('%H','now','localtime') + 0) || strftime(':%M:%S','now','localtime')),
-  LastPostTime TEXT DEFAULT (strftime('%Y','now','localtime') || '/' || (strftime('%m','now','localtime') + 0) || '/' || (strftime('%d','now','localtime') + 0) || ' ' || (strftime('%H','now','localtime') + 0) || strftime(':%M:%S','now','localtime')),
+  RegTime TEXT DEFAULT (strftime('%Y/%m/%d %H:%M:%S','now','localtime')),
+  LastPostTime TEXT DEFAULT (strftime('%Y/%m/%d %H:%M:%S','now','localtime')),
   LoginCount INTEGER DEFAULT 0,
   LoginIp TEXT,
   LoginPort TEXT,
-  LoginTime TEXT DEFAULT (strftime('%Y','now','localtime') || '/' || (strftime('%m','now','localtime') + 0) || '/' || (strftime('%d','now','localtime') + 0) || ' ' || (strftime('%H','now','localtime') + 0) || strftime(':%M:%S','now','localtime')),
+  LoginTime TEXT DEFAULT (strftime('%Y/%m/%d %H:%M:%S','now','localtime')),
   LastIP TEXT,
-  LastTime TEXT DEFAULT (strftime('%Y','now','localtime') || '/' || (strftime('%m','now','localtime') + 0) || '/' || (strftime('%d','now','localtime') + 0) || ' ' || (strftime('%H','now','localtime') + 0) || strftime(':%M:%S','now','localtime'))
+  LastTime TEXT DEFAULT (strftime('%Y/%m/%d %H:%M:%S','now','localtime'))
 );
 
 CREATE TABLE UserLog (
@@ -76,7 +76,7 @@ CREATE TABLE AccBox (
   IsSSE INTEGER,
   sseColumn TEXT,
   Remark TEXT,
-  AddTime TEXT DEFAULT (strftime('%Y','now','localtime') || '/' || (strftime('%m','now','localtime') + 0) || '/' || (strftime('%d','now','localtime') + 0) || ' ' || (strftime('%H','now','localtime') + 0) || strftime(':%M:%S','now','localtime')),
+  AddTime TEXT DEFAULT (strftime('%Y/%m/%d %H:%M:%S','now','localtime')),
   LastTime TEXT
 );
 
@@ -93,7 +93,7 @@ CREATE TABLE AccBoxBook (
   Remark TEXT,
   IsSSE INTEGER,
   sseColumn TEXT,
-  AddTime TEXT DEFAULT (strftime('%Y','now','localtime') || '/' || (strftime('%m','now','localtime') + 0) || '/' || (strftime('%d','now','localtime') + 0) || ' ' || (strftime('%H','now','localtime') + 0) || strftime(':%M:%S','now','localtime')),
+  AddTime TEXT DEFAULT (strftime('%Y/%m/%d %H:%M:%S','now','localtime')),
   LastTime TEXT
 );
 
@@ -109,7 +109,7 @@ CREATE TABLE AccCourse (
   Remark TEXT,
   IsSSE INTEGER,
   sseColumn TEXT,
-  AddTime TEXT DEFAULT (strftime('%Y','now','localtime') || '/' || (strftime('%m','now','localtime') + 0) || '/' || (strftime('%d','now','localtime') + 0) || ' ' || (strftime('%H','now','localtime') + 0) || strftime(':%M:%S','now','localtime')),
+  AddTime TEXT DEFAULT (strftime('%Y/%m/%d %H:%M:%S','now','localtime')),
   LastTime TEXT
 );
 
@@ -127,7 +127,7 @@ CREATE TABLE AccBank (
   IsSSE INTEGER,
   sseColumn TEXT,
   Remark TEXT,
-  AddTime TEXT DEFAULT (strftime('%Y','now','localtime') || '/' || (strftime('%m','now','localtime') + 0) || '/' || (strftime('%d','now','localtime') + 0) || ' ' || (strftime('%H','now','localtime') + 0) || strftime(':%M:%S','now','localtime')),
+  AddTime TEXT DEFAULT (strftime('%Y/%m/%d %H:%M:%S','now','localtime')),
   LastTime TEXT
 );
 
@@ -142,7 +142,7 @@ CREATE TABLE AccType (
   Remark TEXT,
   IsSSE INTEGER,
   sseColumn TEXT,
-  AddTime TEXT DEFAULT (strftime('%Y','now','localtime') || '/' || (strftime('%m','now','localtime') + 0) || '/' || (strftime('%d','now','localtime') + 0) || ' ' || (strftime('%H','now','localtime') + 0) || strftime(':%M:%S','now','localtime')),
+  AddTime TEXT DEFAULT (strftime('%Y/%m/%d %H:%M:%S','now','localtime')),
   LastTime TEXT
 );
 
@@ -171,7 +171,7 @@ CREATE TABLE AccUser (
   UnitPrice REAL,
   Remark TEXT,
   SysRemark TEXT,
-  AddTime TEXT DEFAULT (strftime('%Y','now','localtime') || '/' || (strftime('%m','now','localtime') + 0) || '/' || (strftime('%d','now','localtime') + 0) || ' ' || (strftime('%H','now','localtime') + 0) || strftime(':%M:%S','now','localtime')),
+  AddTime TEXT DEFAULT (strftime('%Y/%m/%d %H:%M:%S','now','localtime')),
   LastTime TEXT
 );
 
@@ -191,8 +191,8 @@ CREATE TABLE AccAcc (
   nowYsMoney REAL DEFAULT 0,
   nowYzMoney REAL DEFAULT 0,
   AddIP TEXT,
-  AddTime TEXT DEFAULT (strftime('%Y','now','localtime') || '/' || (strftime('%m','now','localtime') + 0) || '/' || (strftime('%d','now','localtime') + 0) || ' ' || (strftime('%H','now','localtime') + 0) || strftime(':%M:%S','now','localtime')),
-  LastTime TEXT DEFAULT (strftime('%Y','now','localtime') || '/' || (strftime('%m','now','localtime') + 0) || '/' || (strftime('%d','now','localtime') + 0) || ' ' || (strftime('%H','now','localtime') + 0) || strftime(':%M:%S','now','localtime')),
+  AddTime TEXT DEFAULT (strftime('%Y/%m/%d %H:%M:%S','now','localtime')),
+  LastTime TEXT DEFAULT (strftime('%Y/%m/%d %H:%M:%S','now','localtime')),
   Remark TEXT
 );
 
@@ -230,5 +230,5 @@ CREATE TABLE AccAccRecord (
   memoSNo TEXT,
   AddIp TEXT,
   AddTime TEXT,
-  LastTime TEXT DEFAULT (strftime('%Y','now','localtime') || '/' || (strftime('%m','now','localtime') + 0) || '/' || (strftime('%d','now','localtime') + 0) || ' ' || (strftime('%H','now','localtime') + 0) || strftime(':%M:%S','now','localtime'))
+  LastTime TEXT DEFAULT (strftime('%Y/%m/%d %H:%M:%S','now','localtime'))
 );

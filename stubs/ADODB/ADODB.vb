@@ -4,7 +4,7 @@
 ' (under Mono: ~/.local/share/WelmeFen/SqlServer). Only this machine is served. The stored
 ' procedures ExecSql, Pagination and SaveLog are the server's own part (Command.Execute); the T-SQL
 ' the program sends (Select Top N, the SET XACT_ABORT ON;BEGIN TRANSACTION ... COMMIT TRANSACTION
-' wrapper) is turned into SQLite by SqlServer.Translate.
+' wrapper, quoted dates) is turned into SQLite by SqlServer.Translate.
 Imports System.Data.SQLite
 Imports System.Runtime.InteropServices
 Imports System.Text.RegularExpressions
@@ -47,11 +47,19 @@ Namespace ADODB
             Return Db
         End Function
 
+        ' A quoted date (year first: the program's culture, the date pickers) is kept as a datetime column keeps
+        ' it, so that it compares in date order: 'yyyy/MM/dd HH:mm:ss' text, 'yyyy/MM/dd' for midnight.
+        Function DateText(ByVal Quoted As String) As String
+            Dim D As Date
+            If Not Regex.IsMatch(Quoted, "^'\d{4}[-/]\d{1,2}[-/]\d{1,2}( +\d{1,2}:\d{2}(:\d{2})?)?'$") OrElse Not Date.TryParse(Quoted.Trim("'"c), D) Then Return Quoted
+            Return "'" & D.ToString(If(D.TimeOfDay.Ticks = 0, "yyyy\/MM\/dd", "yyyy\/MM\/dd HH:mm:ss")) & "'"
+        End Function
+
         ' T-SQL -> SQLite. Quoted values are masked first so that only the statement text is rewritten.
         Function Translate(ByVal Sql As String, ByRef Atomic As Boolean) As String
             Dim Values As New List(Of String)
             Dim S As String = Regex.Replace(Sql, "'(?:[^']|'')*'", Function(m As Match)
-                                                                      Values.Add(m.Value)
+                                                                      Values.Add(DateText(m.Value))
                                                                       Return ChrW(1) & (Values.Count - 1) & ChrW(2)
                                                                   End Function)
             Dim W As Match = Regex.Match(S, "^\s*SET\s+XACT_ABORT\s+ON\s*;\s*BEGIN\s+TRANSACTION\b(.*)\bCOMMIT\s+TRANSACTION\s*;?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
@@ -272,12 +280,12 @@ Namespace ADODB
                     Dim Args As New Dictionary(Of String, Object) From {{"@PageRows", CLng(P("@PageSize"))}, {"@SkipRows", CLng(P("@PageSize")) * CLng(P("@CurrentPage"))}}
                     Return Conn.Run(SqlServer.Translate("Select " & P("@Fields") & Body & IIf(P("@Order") = "", "", " Order By " & P("@Order")), Atomic) & " LIMIT @PageRows OFFSET @SkipRows", False, Args)
                 Case "savelog"
-                    ' AddTime is written as text in the current culture, as the local database's log rows are.
+                    ' AddTime is written as the server's datetime text (see DateText).
                     Dim Args As New Dictionary(Of String, Object)
                     For Each Fld As String In New String() {"ScPage", "Title", "LSNo", "Txt", "PassID", "AddIp"}
                         Args.Add("@" & Fld, P("@" & Fld))
                     Next
-                    Args.Add("@AddTime", CStr(Now()))
+                    Args.Add("@AddTime", Now.ToString("yyyy\/MM\/dd HH:mm:ss"))
                     Conn.Run("Insert Into UserLog(ScPage,Title,LSNo,Txt,PassID,AddIp,AddTime) Values(@ScPage,@Title,@LSNo,@Txt,@PassID,@AddIp,@AddTime)", False, Args)
                     Parameters("@SaveStatus").Value = 1
                     Return New Recordset

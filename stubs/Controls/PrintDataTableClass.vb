@@ -1,5 +1,6 @@
 ' Stand-in for the maker's shared library (GatherWealthSysPublicNet, also spelled CyteVelSysPublicNet), which can't be had.
 Imports System.Drawing.Printing
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("WelmeFen.Tests")>
 
 Namespace GatherWealthSysPublicNet
     ''' <summary>Prints a DataTable as a grid of text under its column captions, with the page setup saved by gwPrintPageSetup.</summary>
@@ -9,7 +10,7 @@ Namespace GatherWealthSysPublicNet
         Private ErrPrintSettingV As String = "Error: 打印设置有误."
         Private PageTxtV As String = "Page "
         Private ReadOnly ErrNoPrinterV As String = "Error: 没有找到默认的打印机."
-        Private widths As Single(), rowIndex As Integer, pageNo As Integer
+        Private widths As Single(), fontSize As Single, rowIndex As Integer, pageNo As Integer
 
         Sub New(ByVal dt As DataTable, ByVal startupPath As String)
             Data = dt : StartupPathV = startupPath
@@ -39,12 +40,8 @@ Namespace GatherWealthSysPublicNet
 
         ''' <summary>quietly = 1 prints on the default printer at once; otherwise the print dialog asks first.</summary>
         Public Sub Print(ByVal quietly As Integer)
-            Using doc As New PrintDocument
+            Using doc As PrintDocument = Document()
                 If Not doc.PrinterSettings.IsValid Then MsgBox(ErrNoPrinterV, MsgBoxStyle.Exclamation) : Return
-                doc.DocumentName = Data.TableName
-                If Setting IsNot Nothing Then gwPrintPageSetup.ClassPageSetup.Apply(Setting, doc.DefaultPageSettings)
-                rowIndex = 0 : pageNo = 0 : widths = Nothing
-                AddHandler doc.PrintPage, AddressOf PrintPage
                 If quietly = 1 Then doc.Print() : Return
                 Using dlg As New PrintDialog With {.Document = doc, .UseEXDialog = True}
                     If dlg.ShowDialog() = DialogResult.OK Then doc.Print()
@@ -52,23 +49,43 @@ Namespace GatherWealthSysPublicNet
             End Using
         End Sub
 
+        ''' <summary>The table's pages as a document, laid out with the page setup that PrintSettingBin read.</summary>
+        Friend Function Document() As PrintDocument
+            Dim doc As New PrintDocument With {.DocumentName = Data.TableName}
+            If Setting IsNot Nothing Then gwPrintPageSetup.ClassPageSetup.Apply(Setting, doc.DefaultPageSettings)
+            AddHandler doc.BeginPrint, Sub()
+                                           rowIndex = 0 : pageNo = 0 : widths = Nothing
+                                       End Sub
+            AddHandler doc.PrintPage, AddressOf PrintPage
+            Return doc
+        End Function
+
         Private Sub PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
             ' Drawn in points: Mono's printer graphics places text right only in that unit.
             Dim g As Graphics = e.Graphics, cols As Integer = Data.Columns.Count, b As Rectangle = e.MarginBounds
             g.PageUnit = GraphicsUnit.Point
             Dim m As New RectangleF(b.X * 0.72F, b.Y * 0.72F, b.Width * 0.72F, b.Height * 0.72F)
-            Using f As New Font(FontFamily.GenericSansSerif, 9), fb As New Font(f, FontStyle.Bold)
-                Dim h As Single = f.SizeInPoints * 2
-                If widths Is Nothing Then
-                    ' Each column as wide as its longest text, all shrunk together when they don't fit across the page.
+            If widths Is Nothing Then
+                Using f As New Font(FontFamily.GenericSansSerif, 9), fb As New Font(f, FontStyle.Bold)
+                    ' Each column as wide as its longest text; when they don't fit across the page, the columns and the
+                    ' type shrink together down to 5 points, then the widest columns give way (their texts cut short).
                     widths = Enumerable.Range(0, cols).Select(Function(c) Data.Rows.Cast(Of DataRow).Select(Function(r) g.MeasureString(Convert.ToString(r(c)), f).Width).
                         DefaultIfEmpty(0).Max()).ToArray()
                     For c As Integer = 0 To cols - 1
                         widths(c) = Math.Max(widths(c), g.MeasureString(Data.Columns(c).Caption, fb).Width) + 6
                     Next
-                    Dim k As Single = Math.Min(1, m.Width / Math.Max(1, widths.Sum()))
+                    Dim k As Single = Math.Max(5 / 9, Math.Min(1, m.Width / Math.Max(1, widths.Sum())))
                     widths = widths.Select(Function(w) w * k).ToArray()
-                End If
+                    fontSize = 9 * k
+                    Dim cap As Single = widths.DefaultIfEmpty(0).Max()
+                    Do While cap > 10 AndAlso widths.Sum(Function(w) Math.Min(w, cap)) > m.Width
+                        cap -= 1
+                    Loop
+                    widths = widths.Select(Function(w) Math.Min(w, cap)).ToArray()
+                End Using
+            End If
+            Using f As New Font(FontFamily.GenericSansSerif, fontSize), fb As New Font(f, FontStyle.Bold)
+                Dim h As Single = f.SizeInPoints * 2
                 pageNo += 1
                 Dim y As Single = m.Top
                 Dim drawRow = Sub(cells As IEnumerable(Of String), font As Font)

@@ -17,7 +17,9 @@ Namespace gwPrintPageSetup
         End Function
 
         Friend Shared Sub Apply(ByVal v As Integer(), ByVal pg As PageSettings)
-            pg.PaperSize = If(pg.PrinterSettings.PaperSizes.Cast(Of PaperSize).FirstOrDefault(Function(p) p.Width = v(0) AndAlso p.Height = v(1)), New PaperSize("Custom", v(0), v(1)))
+            ' The printer's own paper of that size when there is a printer (with none, Mono lists no papers).
+            Dim named As PaperSize = If(pg.PrinterSettings.IsValid, pg.PrinterSettings.PaperSizes.Cast(Of PaperSize).FirstOrDefault(Function(p) p.Width = v(0) AndAlso p.Height = v(1)), Nothing)
+            pg.PaperSize = If(named, New PaperSize("Custom", v(0), v(1)))
             pg.Landscape = v(2) = 1
             pg.Margins = New Margins(v(3), v(4), v(5), v(6))
         End Sub

@@ -22,7 +22,7 @@ Namespace GatherWealthSysPublicNet
 
         ''' <summary>Text made safe inside a '...' SQL literal: single quotes are doubled.</summary>
         Public Shared Function SafeRequest(ByVal x As Object, Optional ByVal eType As Integer = 1, Optional ByVal eMultiLine As Integer = 0) As String
-            Return Replace(ClearNullValue(x), "'", "''")
+            Return ClearNullValue(x).Replace("'", "''")
         End Function
 
         ''' <summary>The number in x (decimals kept); 0 when x is not numeric.</summary>
@@ -149,10 +149,10 @@ Namespace GatherWealthSysPublicNet
             Return Now.ToString("yyyyMMddHHmmss")
         End Function
 
-        ''' <summary>x as a Date; Date.MinValue when x is not a date. Instance-only so it does not hide VB's DateValue.</summary>
+        ''' <summary>x as a Date; 1599-01-01 (the "no date" mark myData tests for) when x is not a date. Instance-only so it does not hide VB's DateValue.</summary>
         Public Function DateValue(ByVal x As Object) As Date
             If Not IsBlank(x) AndAlso IsDate(x) Then Return CDate(x)
-            Return Date.MinValue
+            Return New Date(1599, 1, 1)
         End Function
 
         Public Shared Function FileIsExist(ByVal path As String) As Boolean

@@ -1,0 +1,186 @@
+Imports System.Data.SQLite
+Imports System.Windows.Forms.DataVisualization.Charting
+''' <summary>Account sets, books, banks, types, projects and the balance warning; each test uses a new PassID.</summary>
+Public Class AccountSetTests
+    Private Shared Sub LogIn()
+        TestEnv.Init()
+        Threading.SpinWait.SpinUntil(Function() LocalConn.SqliteConn IsNot Nothing, 60000)
+        MainMod.SoftCultureSet()
+        Settings.LoginUser.PassID = 770000 + New Random().Next(99999)
+        Settings.LoginUser.sseOpen = 0
+        Directory.CreateDirectory(Application.StartupPath & "\User\DayAccount\" & Settings.LoginUser.PassID)
+        Settings.UserSoftSettingLoad()
+        Settings.UserSoftConfigLoad()
+    End Sub
+
+    Private Shared Function Exec(ByVal sql As String, ParamArray v() As Object) As Object
+        Using cmd As New SQLiteCommand(sql, LocalConn.SqliteConn)
+            For i As Integer = 0 To v.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, v(i)) : Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Function Press(ByVal f As Object, ByVal handler As String, Optional ByVal answer As String = "") As List(Of String)
+        Return TestEnv.Answering(answer, Sub() f.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty}))
+    End Function
+
+    Private Shared Function AddSet(ByVal title As String) As String
+        Using f As New AccBoxAdd With {.toDialog = 1}
+            f.txtTitle.Text = title
+            Press(f, "btnSave_Click")
+        End Using
+        Return CStr(Exec("Select BoxKey From AccBox Where PassID=@p0 And Title=@p1", Settings.LoginUser.PassID, title))
+    End Function
+
+    Private Shared Sub AddRecord(ByVal box As String, ByVal day As Integer, ByVal mType As String, ByVal money As Double, Optional ByVal user As String = "U", Optional ByVal bank As String = "", Optional ByVal handler As String = "")
+        Exec("Insert Into AccAccRecord(PassID,UserID,UserTitle,AccDay,BoxKey,BankKey,handlerKey,mType,eMoney) Values(@p0,@p1,@p1,@p2,@p3,@p4,@p5,@p6,@p7)",
+             Settings.LoginUser.PassID, user, New Date(2020, 3, day).ToShortDateString, box, bank, handler, mType, money)
+    End Sub
+
+    Private Shared Sub SetRange(ByVal a As DateTimePicker, ByVal b As DateTimePicker)
+        For Each p In {a, b} : p.Format = DateTimePickerFormat.Custom : p.CustomFormat = "yyyy-MM-dd" : Next
+        a.Value = New Date(2020, 3, 1) : b.Value = New Date(2020, 3, 9)
+    End Sub
+
+    Private Shared Function Menu(ByVal key As String) As String
+        Return WelmeFen.My.MyProject.Forms.sFrame.HeadMenuAccBox.DropDownItems("MenuAccBox" & key).Text
+    End Function
+
+    Private Shared Function Labels(ByVal s As Series) As String
+        Return String.Join(";", s.Points.Select(Function(p) p.AxisLabel))
+    End Function
+
+    <Fact>
+    Public Sub AddSetChecksTitleGivesKeysListsItInMenuAndEditRenamesIt()
+        LogIn()
+        Using f As New AccBoxAdd With {.toDialog = 1}
+            Assert.Equal(SysLanguageNet.GetLanguageData("t", "/Root/sFrm/AccBox/Msg/Form.Err.1"), Press(f, "btnSave_Click").Single().Split("|"c)(0))
+        End Using
+        Dim k1 As String = AddSet("Home"), k2 As String = AddSet("Shop")
+        Assert.Matches("^[A-Z]{3}[0-9A-Z]{29}$", k1)
+        Assert.NotEqual(k1, k2)
+        Assert.Equal("Home", Menu(k1))
+        Using f As New AccBoxUpd With {.AccBoxKey = k1}
+            Assert.True(f.FrmLoad())
+            f.txtTitle.Text = "Home2"
+            Press(f, "btnSave_Click")
+        End Using
+        Assert.Equal("Home2", CStr(Exec("Select Title From AccBox Where BoxKey=@p0", k1)))
+        Assert.Equal("Home2", Menu(k1))
+    End Sub
+
+    <Fact>
+    Public Sub OpenSetFillsItsListsWithBooksChannelsAndTypesAsStored()
+        LogIn()
+        Dim box As String = AddSet("Open")
+        For Each t In {"Book", "Chnnl"}
+            Using f As New AccBookAdd With {.dataAccBook = t, .AccBoxKey = box}
+                f.txtTitle.Text = t & "1"
+                Press(f, "btnSave_Click")
+            End Using
+        Next
+        For Each t In {"Handler", "Voucher"}
+            Using f As New AccTypeAdd With {.dataAccType = t}
+                f.txtTitle.Text = t & "1"
+                Press(f, "btnSave_Click")
+            End Using
+        Next
+        Using f As New AccBox With {.AccBoxKey = box}
+            f.loadKeyListAll()
+            Assert.Equal("Book1", f.txtBookKey.Items(0).ToString)
+            Assert.Equal("Chnnl1", f.txtCnlKey.Items(0).ToString)
+            Assert.Equal("Handler1", f.txthandlerKey.Items(0).ToString)
+            Assert.Equal("Voucher1", f.txtvoucherKey.Items(0).ToString)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClearingEmptiesOnlyTheChosenSetAndDeletingRemovesSeveral()
+        LogIn()
+        Dim keys = {AddSet("C1"), AddSet("C2"), AddSet("C3")}
+        For Each k In keys
+            AddRecord(k, 2, "s", 10)
+            Exec("Insert Into AccAcc(BoxKey,UserID,PassID) Values(@p0,1,@p1)", k, Settings.LoginUser.PassID)
+            Exec("Insert Into AccBoxBook(BoxKey,PassID,Type,Title) Values(@p0,@p1,'Book','B')", k, Settings.LoginUser.PassID)
+        Next
+        Dim count = Function(k As String) CInt(Exec("Select (Select count(*) From AccAccRecord Where BoxKey=@p0)+(Select count(*) From AccAcc Where BoxKey=@p0)+(Select count(*) From AccBoxBook Where BoxKey=@p0)", k))
+        Dim lv As New ListView
+        For Each k In keys : lv.Items.Add(k, k, 0) : Next
+        Using f As New AccBoxClearConfirm With {.sltKey = keys(0), .reFrmObj = lv}
+            f.delAccBoxData.Checked = True
+            Press(f, "BtnBin_Click", "Yes")
+        End Using
+        Assert.Equal(0, count(keys(0)))
+        Assert.Equal(3, count(keys(1)))
+        Assert.Equal(1, CInt(Exec("Select count(*) From AccBox Where BoxKey=@p0", keys(0))))
+        Using f As New AccBoxClearConfirm With {.sltKey = keys(1) & "," & keys(2), .reFrmObj = lv}
+            f.delAccBoxBase.Checked = True
+            Press(f, "BtnBin_Click", "Yes")
+        End Using
+        Assert.Equal(0, count(keys(1)) + count(keys(2)))
+        Assert.Equal(1, CInt(Exec("Select count(*) From AccBox Where PassID=@p0", Settings.LoginUser.PassID)))
+        Assert.Equal(keys(0), lv.Items.Cast(Of ListViewItem).Single().Name)
+        Using f As New AccBoxClear
+            Assert.Equal(SysLanguageNet.GetLanguageData("t", "/Root/sFrm/AccBoxClear/Msg/Err.Slt"), TestEnv.Answering("", Sub() f.ConfirmClear("")).Single().Split("|"c)(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BooksSaveDefaultOrCopiedIconListAndEdit()
+        LogIn()
+        Dim box As String = AddSet("Books")
+        Dim img As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
+        Using b As New Drawing.Bitmap(4, 4) : b.Save(img) : End Using
+        Using f As New AccBookAdd With {.dataAccBook = "Book", .AccBoxKey = box}
+            f.txtTitle.Text = "Plain" : Press(f, "btnSave_Click")
+            f.txtTitle.Text = "Pic" : f.RadioIcoSelf.Checked = True : f.icoPath.Text = img : f.icoPath.Tag = ".png"
+            Press(f, "btnSave_Click")
+        End Using
+        Assert.Equal("def", CStr(Exec("Select IcoPath From AccBoxBook Where BoxKey=@p0 And Title='Plain'", box)))
+        Dim ico As String = CStr(Exec("Select IcoPath From AccBoxBook Where BoxKey=@p0 And Title='Pic'", box))
+        Assert.StartsWith("\User\DayAccount\" & Settings.LoginUser.PassID & "\Image\", ico)
+        Assert.True(File.Exists(Application.StartupPath & ico))
+        Using f As New AccBook With {.dataAccBook = "Book", .AccBoxKey = box}
+            f.loadListView()
+            Dim items = f.ListViewBook.Items.Cast(Of ListViewItem).ToDictionary(Function(i) i.Text)
+            Assert.Equal("book", items("Plain").ImageKey)
+            Assert.True(f.ImageList1.Images.ContainsKey(items("Pic").Name))
+            Dim key As String = items("Pic").Name
+            Using u As New AccBookUpd With {.AccBookKey = key, .SpaceFrm = New DataSpace}
+                u.FrmLoad()
+                u.txtTitle.Text = "Pic2"
+                Press(u, "btnSave_Click")
+            End Using
+            Assert.Equal("Pic2", CStr(Exec("Select Title From AccBoxBook Where BookKey=@p0", key)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ProjectsAddTopAndChildThenDeleteOnlyLeaves()
+        LogIn()
+        Dim tree As New TreeView
+        Dim add = Sub(parent As String, title As String)
+                      Using f As New AccCourseAdd With {.FromObj = If(parent = "root", Nothing, tree)}
+                          f.txtFKey.Items.Add(New GwItem("root", "root", 0, "", ""))
+                          f.LoadCueTree("root", f.txtFKey)
+                          f.txtFKey.SelectedIndex = f.txtFKey.Items.Cast(Of GwItem).ToList().FindIndex(Function(i) i.value = parent)
+                          f.txtTitle.Text = title
+                          Press(f, "btnSave_Click")
+                      End Using
+                  End Sub
+        add("root", "Top")
+        Dim top As String = CStr(Exec("Select cueKey From AccCourse Where PassID=@p0 And Title='Top'", Settings.LoginUser.PassID))
+        Using c As New AccCourse
+            c.LoadCueTree("root", tree)
+            add(top, "Kid")
+            Assert.Equal("Kid", tree.Nodes(top).Nodes(0).Text)
+            Assert.Equal(2, CInt(Exec("Select Layer From AccCourse Where FcueKey=@p0", top)))
+            c.LoadCueTree("root", c.TreeView1)
+            c.TreeView1.SelectedNode = c.TreeView1.Nodes(top)
+            Assert.Equal(SysLanguageNet.GetLanguageData("t", "/Root/sFrm/AccCue/Msg/Form.Err.2"), Press(c, "MenuItemInfoDel_Click").Single().Split("|"c)(0))
+            c.TreeView1.SelectedNode = c.TreeView1.Nodes(top).Nodes(0)
+            Press(c, "MenuItemInfoDel_Click", "OK")
+        End Using
+        Assert.Equal("Top", CStr(Exec("Select group_concat(Title) From AccCourse Where PassID=@p0", Settings.LoginUser.PassID)))
+    End Sub
+End Class
