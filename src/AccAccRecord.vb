@@ -26,12 +26,8 @@ Partial Public Class AccAccRecord
         End Try
     End Sub
 
-    Private FrmLoaded As Boolean
     Private Sub AccAccRecord_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If toSpace = 0 Then Me.MdiParent = sFrame
-        ' Mono raises Load once more from inside the MdiParent setter; the tab and lists are made once.
-        If FrmLoaded Then Exit Sub
-        FrmLoaded = True
         If toSpace = 0 Then sFrame.AddPageTabItem(Me.Tag, Me.Text)
         PictureExtHide()                                       '隐藏展开层
         With Me.MultiColHeaderDgv1

@@ -287,8 +287,7 @@ Module MainMod
                 .Show()
                 ' The default range runs from DayInterval days before today to the start of
                 ' tomorrow, so all of today is included. Example: with DayInterval 30 the list
-                ' covers the last 30 days plus today. Both Value and Text are set, and only after
-                ' Show.
+                ' covers the last 30 days plus today. The values are set only after Show.
                 .DateTimeBegin.Value = Date.Now.Date.AddDays(-UserSoftSettings.DayInterval)
                 .DateTimeEnd.Value = Date.Now.Date.AddDays(1)
                 .LoadDBList(QTrem, 0, 0)
