@@ -183,4 +183,81 @@ Public Class AccountSetTests
         End Using
         Assert.Equal("Top", CStr(Exec("Select group_concat(Title) From AccCourse Where PassID=@p0", Settings.LoginUser.PassID)))
     End Sub
+    <Fact>
+    Public Sub BanksAddListEditDeleteAndChartPerBank()
+        LogIn()
+        Using f As New AccBankAdd
+            Assert.Equal(SysLanguageNet.GetLanguageData("t", "/Root/sFrm/AccBank/Msg/Form.Err.1"), Press(f, "btnSave_Click").Single().Split("|"c)(0))
+            For Each t In {"BankA", "BankB"} : f.txtTitle.Text = t : Press(f, "btnSave_Click") : Next
+        End Using
+        Dim keyA As String = CStr(Exec("Select BankKey From AccBank Where PassID=@p0 And Title='BankA'", Settings.LoginUser.PassID))
+        Dim keyB As String = CStr(Exec("Select BankKey From AccBank Where PassID=@p0 And Title='BankB'", Settings.LoginUser.PassID))
+        Using u As New AccBankUpd With {.AccBankKey = keyA, .SpaceFrm = New DataSpace}
+            Assert.True(u.FrmLoad())
+            u.txtTitle.Text = "BankA2"
+            Press(u, "btnSave_Click")
+        End Using
+        Assert.Equal("BankA2", CStr(Exec("Select Title From AccBank Where BankKey=@p0", keyA)))
+        Dim box As String = AddSet("Banks")
+        AddRecord(box, 2, "s", 30, bank:=keyA) : AddRecord(box, 3, "z", 5, bank:=keyA) : AddRecord(box, 4, "s", 20, bank:=keyB)
+        Using a As New AccBankAnalyse
+            TestEnv.Answering("", Sub() a.Show())
+            SetRange(a.txtDateStart, a.txtDateEnd)
+            Assert.Empty(TestEnv.Answering("", Sub() a.accBankRankList()))
+            Assert.Equal("BankA2(35);BankB(20)", Labels(a.Chart1.Series("daySpline")))
+        End Using
+        Using l As New AccBank
+            TestEnv.Answering("", Sub() l.Show())
+            l.loadListView()
+            Assert.Equal({"BankA2", "BankB"}, l.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            l.ListView1.Items(keyB).Selected = True
+            TestEnv.Answering("OK", Sub() l.accBankDel())
+            Assert.Equal("BankA2", l.ListView1.Items.Cast(Of ListViewItem).Single().Text)
+        End Using
+        Assert.Equal(0, CInt(Exec("Select count(*) From AccBank Where BankKey=@p0", keyB)))
+    End Sub
+
+    <Fact>
+    Public Sub TypesAddListEditAndPieGroupsPerHandler()
+        LogIn()
+        Using f As New AccTypeAdd With {.dataAccType = "Handler"}
+            Assert.Equal(SysLanguageNet.GetLanguageData("t", "/Root/sFrm/AccType/Msg/Form.Err.1"), Press(f, "btnSave_Click").Single().Split("|"c)(0))
+            For Each t In {"Ann", "Bob"} : f.txtTitle.Text = t : Press(f, "btnSave_Click") : Next
+        End Using
+        Dim keyA As String = CStr(Exec("Select TypeKey From AccType Where PassID=@p0 And Title='Ann'", Settings.LoginUser.PassID))
+        Using u As New AccTypeUpd With {.AccTypeKey = keyA, .SpaceFrm = New DataSpace}
+            Assert.True(u.FrmLoad())
+            u.txtTitle.Text = "Ann2"
+            Press(u, "btnSave_Click")
+        End Using
+        Assert.Equal("Ann2", CStr(Exec("Select Title From AccType Where TypeKey=@p0", keyA)))
+        Using l As New AccType With {.dataAccType = "Handler"}
+            l.loadListView()
+            Assert.Equal({"Ann2", "Bob"}, l.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(l.ListView1.Columns.IndexOfKey("HeaderTitle")).Text).OrderBy(Function(t) t))
+        End Using
+        Dim box As String = AddSet("Types")
+        AddRecord(box, 2, "s", 7, handler:=keyA) : AddRecord(box, 5, "s", 3, handler:=keyA)
+        Using a As New AccTypeAnalyse With {.dataAccType = "Handler"}
+            TestEnv.Answering("", Sub() a.Show())
+            SetRange(a.txtDateStart, a.txtDateEnd)
+            Assert.Empty(TestEnv.Answering("", Sub() a.accBoxUserRankList()))
+            Assert.Equal("Ann2(10)", Labels(a.Chart1.Series.Single()))
+        End Using
+    End Sub
+    <Fact>
+    Public Sub WarningListsOnlyBalancesAboveTheLimit()
+        LogIn()
+        Dim box As String = AddSet("Warn")
+        For Each u In {New With {.id = 1, .ys = 900, .s = 100}, New With {.id = 2, .ys = 300, .s = 250}}
+            Exec("Insert Into AccUser(UserID,PassID,PetName) Values(@p0,@p1,@p2)", u.id + Settings.LoginUser.PassID * 10, Settings.LoginUser.PassID, "P" & u.id)
+            Exec("Insert Into AccAcc(BoxKey,UserID,PassID,ysMoney,sMoney) Values(@p0,@p1,@p2,@p3,@p4)", box, u.id + Settings.LoginUser.PassID * 10, Settings.LoginUser.PassID, u.ys, u.s)
+        Next
+        Settings.UserSoftFn.AccWaringNumb = 500
+        Assert.Empty(TestEnv.Answering("", Sub() MainMod.AccWaringBin("UserAcc")))
+        Using w As AccWaring = SysFrm.FrmFind("Frm_AccWaring", GatherWealthSysPublicNet.FormClass.checkTypeEnum.Tag)
+            Assert.Equal("P1", w.ListView1.Items.Cast(Of ListViewItem).Single().SubItems(w.ListView1.Columns.IndexOfKey("HeaderPetName")).Text)
+        End Using
+        Settings.UserSoftFn.AccWaringNumb = 5000
+        Assert.Equal(SysLanguageNet.GetLanguageData("t", "/Root/sFrm/AccWaring/Msg/Data.Not"), TestEnv.Answering("", Sub() MainMod.AccWaringBin("UserAcc")).Single().Split("|"c)(0))
+    End Sub
 End Class
