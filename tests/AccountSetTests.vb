@@ -260,4 +260,18 @@ Public Class AccountSetTests
         Settings.UserSoftFn.AccWaringNumb = 5000
         Assert.Equal(SysLanguageNet.GetLanguageData("t", "/Root/sFrm/AccWaring/Msg/Data.Not"), TestEnv.Answering("", Sub() MainMod.AccWaringBin("UserAcc")).Single().Split("|"c)(0))
     End Sub
+    <Fact>
+    Public Sub SetAnalysisDrawsDailyIncomeAndRanksCustomers()
+        LogIn()
+        Dim box As String = AddSet("Ana")
+        AddRecord(box, 2, "s", 10, "Amy") : AddRecord(box, 2, "s", 5, "Amy") : AddRecord(box, 4, "z", 40, "Ben")
+        Using a As New AccBoxAnalyse With {.AccBoxKey = box}
+            TestEnv.Answering("", Sub() a.Show())
+            SetRange(a.txtDateStart, a.txtDateEnd)
+            a.txtTopN.Text = "5"
+            a.BtnBegin.PerformClick()
+            Assert.Equal({0, 15, 0, 0}, a.Chart1.Series("daySpline").Points.Take(4).Select(Function(p) CInt(p.YValues(0))))
+            Assert.Equal("Amy;Ben", Labels(a.Chart2.Series("daySpline")))
+        End Using
+    End Sub
 End Class
