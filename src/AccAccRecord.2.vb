@@ -254,7 +254,12 @@ Partial Public Class AccAccRecord
     Private Sub WorkMenuPrintRowDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WorkMenuPrintRowDetails.Click '所选明细的详单
         For Each dgvRow As DataGridViewRow In MultiColHeaderDgv1.SelectedRows
             If IsNumeric(dgvRow.Cells("Id").Value) Then
-                AccRowDPrint(dgvRow.Cells("Id").Value, If(MultiColHeaderDgv1.Columns.Contains("mType"), dgvRow.Cells("mType").Value, "") & SysLanguageNet.GetLanguageData("ReportT", "/Root/sFrm/AccRow"))
+                ' PrintLocalReport throws its no-printer / no-data message.
+                Try
+                    AccRowDPrint(dgvRow.Cells("Id").Value, If(MultiColHeaderDgv1.Columns.Contains("mType"), dgvRow.Cells("mType").Value, "") & SysLanguageNet.GetLanguageData("ReportT", "/Root/sFrm/AccRow"))
+                Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.OkOnly) : Exit For
+                End Try
             End If
         Next
     End Sub

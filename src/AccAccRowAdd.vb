@@ -354,6 +354,7 @@ L0:
 
         Call LoadFrmLanguage()
         Call FrmLanguage()
+        LinkLabelRightFit(Me)
     End Sub
 
     Public Sub LoadFrmLanguage()

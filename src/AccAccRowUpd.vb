@@ -19,6 +19,7 @@ Public Class AccAccRowUpd
         SpaceFrm.SelectedPageTabItem(Me.Tag)
         LoadFrmLanguage()
         FrmLoad()
+        LinkLabelRightFit(Me)
         ' These checks run after FrmLoad, so hidden combos still hold the stored keys and
         ' SaveAccRowData writes them back as loaded.
         If (Settings.UserSoftFn.OpenAccBoxBook = 0) Then

@@ -114,6 +114,7 @@ Public Class Login
 
     Private Sub Login_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadFrmLanguage()
+        LinkLabelRightFit(Me)
         LoadDefLoginUserPwd()
         With LinkLabDataBase
             .BackColor = Color.Transparent

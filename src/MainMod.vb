@@ -76,6 +76,22 @@ Module MainMod
         eCul.DateTimeFormat.LongTimePattern = "HH:mm:ss"
         System.Threading.Thread.CurrentThread.CurrentCulture = eCul
     End Sub
+    ''' <summary>
+    ''' Mono neither draws nor hit-tests the text of a right-aligned LinkLabel that is wider than
+    ''' its text: such labels under eObj are sized to their text with the right edge kept.
+    ''' </summary>
+    Public Sub LinkLabelRightFit(ByVal eObj As Control)
+        If Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        For Each eCtl As Control In eObj.Controls
+            Dim eLink As LinkLabel = TryCast(eCtl, LinkLabel)
+            If eLink IsNot Nothing AndAlso Not eLink.AutoSize AndAlso eLink.TextAlign.ToString.EndsWith("Right") Then
+                Dim eRight As Integer = eLink.Right, eMiddle As Integer = eLink.Top + eLink.Height \ 2
+                eLink.AutoSize = True
+                eLink.Location = New Point(eRight - eLink.Width, eMiddle - eLink.Height \ 2)
+            End If
+            LinkLabelRightFit(eCtl)
+        Next
+    End Sub
     Public Sub RunBin(ByVal ComStrOpen As String, Optional ByVal runType As Integer = 0)
         With SysLoad
             .Tag = "Frm_SysLoad"

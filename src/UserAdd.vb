@@ -9,6 +9,7 @@ Public Class UserAdd
         ToolStripStatusTitle.Text = Me.Text
         txtUserStar.SelectedIndex = 0
         Call LoadFrmLanguage()
+        LinkLabelRightFit(Me)
     End Sub
     Sub LoadFrmLanguage()
         btnReg.Text = SysLanguageNet.GetLanguageData("Caption", "/Root/sPbcOpn/FrmCry/Save.Post")

@@ -14,6 +14,7 @@ Public Class UserUpd
 
 
         LoadFrmLanguage()
+        LinkLabelRightFit(Me)
     End Sub
     Public Sub LoadFrmLanguage()
         btnSave.Text = GetLanguageData("Caption", "/Root/sPbcOpn/FrmCry/Save.Post")

@@ -70,6 +70,21 @@ Public Class LedgerTests
     End Sub
 
     <Fact>
+    Public Sub VoucherPrintRendersTheEntryAndNamesAMissingPrinter()
+        LogIn()
+        Dim box As String = NewItem("AccBox", "BoxKey")
+        SaveEntry(box, "s", "8", "ticket")
+        Dim id As Integer = CInt(Exec("Select Id From AccAccRecord Where BoxKey=@p0", box))
+        ' Rendering gave pages (else the no-data message); they go to the default printer if there is one.
+        Dim ex As Exception = Record.Exception(Sub() MainMod.AccRowDPrint(id, "T"))
+        If New Drawing.Printing.PrinterSettings().IsValid Then
+            Assert.Null(ex)
+        Else
+            Assert.Equal(SysLanguageNet.GetLanguageData("NoDefaultPrinter", "/Root/sPbcOpn/PrintLocalReport"), ex.Message)
+        End If
+    End Sub
+
+    <Fact>
     Public Sub EntryListSearchGivesTheFilteredPageAcrossDayAndMonthChanges()
         LogIn()
         Dim box As String = NewItem("AccBox", "BoxKey"), otherBox As String = NewItem("AccBox", "BoxKey")
