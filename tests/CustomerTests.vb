@@ -157,6 +157,28 @@ Public Class CustomerTests
         Assert.Empty(Application.OpenForms.OfType(Of UserSlt))
     End Sub
 
+    <Fact>
+    Public Sub NewEntryForACustomerOpensTheChosenSetsFormWithTheCustomerFilled()
+        LogIn()
+        Dim id As String = AddUser("Kim")
+        Dim box As String = "K" & Guid.NewGuid().ToString("N")
+        Exec("Insert Into AccBox(BoxKey,Title,PassID) Values(@p0,'KimSet',@p1)", box, Settings.LoginUser.PassID)
+        TestEnv.Answering("", Sub() WelmeFen.My.MyProject.Forms.sFrame.Show())   ' the set picker and the set open in the main window
+        Using f As New UserManage
+            Search(f, "", "")
+            f.ListView1.Items(id).Selected = True
+            Press(f, "WorkMenuAddRowS_Click")
+        End Using
+        Dim slt As AccBoxSlt = SysFrm.FrmFind("Frm_AccBoxSlt_toUser", GatherWealthSysPublicNet.FormClass.checkTypeEnum.Tag)
+        slt.ListView1.Items(box).Selected = True
+        slt.newAccAccType()
+        Dim setFrm As AccBox = SysFrm.FrmFind("Frm_AccBox" & box, GatherWealthSysPublicNet.FormClass.checkTypeEnum.Tag)
+        Assert.NotNull(setFrm)
+        Dim entry As AccAccRowAdd = setFrm.SplitContainer1.Panel2.Controls.OfType(Of AccAccRowAdd).Single()
+        Assert.Equal({"Kim", id, "s"}, {entry.txtUserID.Text, CStr(entry.txtUserID.Tag), entry.AccAccRowType})
+        slt.Close() : setFrm.Close()
+    End Sub
+
     Private Shared Sub Entry(ByVal user As String, ByVal title As String, ByVal type As String, ByVal money As Double, ByVal daysAgo As Integer, Optional ByVal box As String = "", Optional ByVal course As String = "")
         Exec("Insert Into AccAccRecord(PassID,UserID,UserTitle,mRed,AccDay,BoxKey,cueKey,mType,eMoney) Values(@p0,@p1,@p2,0,@p3,@p4,@p5,@p6,@p7)", Settings.LoginUser.PassID, user, title, Today.AddDays(-daysAgo).ToShortDateString(), box, course, type, money)
     End Sub
