@@ -190,6 +190,45 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub TrayMenuWaitsForLoginAndRestoresTheHiddenMainWindow()
+        Ready()
+        Dim tray As SysLoad = WelmeFen.My.MyProject.Forms.SysLoad, main As sFrame = WelmeFen.My.MyProject.Forms.sFrame
+        Dim opening = Function()
+                          Dim e As New ComponentModel.CancelEventArgs
+                          tray.GetType().GetMethod("MenuWork_Opening", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tray, {Nothing, e})
+                          Return e.Cancel
+                      End Function
+        Settings.LoginUser.PassID = 0
+        Assert.True(opening())
+        Settings.LoginUser.PassID = 770000 + New Random().Next(99999)
+        Assert.False(opening())
+        Boxes(Sub() main.Show())
+        Press(main, "HeadMenuHideSFrame_Click")
+        Assert.False(main.Visible)
+        Press(tray, "MenuItemHF_Click")
+        Assert.True(main.Visible)
+        Assert.Equal(FormWindowState.Normal, main.WindowState)
+    End Sub
+
+    <Fact>
+    Public Sub CloseBoxCancelKeepsTheMainWindowThroughMonosFollowingClose()
+        Ready()
+        Dim main As sFrame = WelmeFen.My.MyProject.Forms.sFrame
+        Boxes(Sub() main.Show())
+        Dim send = Sub(msg As Integer, wParam As Integer)
+                       main.GetType().GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {Message.Create(main.Handle, msg, New IntPtr(wParam), IntPtr.Zero)})
+                   End Sub
+        ' The window manager's close arrives under Mono as SC_CLOSE and then WM_CLOSE.
+        Dim seen = TestEnv.Answering("Cancel", Sub()
+                                                   send(274, 61536)
+                                                   send(16, 0)
+                                               End Sub)
+        Assert.Equal(SysLanguageNet.GetLanguageData("t", "/Root/sPbcOpn/Msg/Program/sltExit"), seen.Single().Split("|"c)(0))
+        Assert.False(main.IsDisposed)
+        Assert.True(main.Visible)
+    End Sub
+
+    <Fact>
     Public Sub IniSqlMd5AndRijndaelRules()
         Ready()
         Dim ini As String = "[User]" & vbNewLine & "AutoLogin=1" & vbNewLine & "User=abc" & vbNewLine
