@@ -229,6 +229,19 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub NewsTickerShowsTheHeadlinesOfTheFeedInTurn()
+        Ready()
+        Dim feed As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xml")
+        File.WriteAllText(feed, "<Root><News><Rolling><Item text=""One"" url=""http://one/"" /><Item text=""Two"" url=""http://two/"" /></Rolling></News></Root>")
+        Dim label As New ToolStripStatusLabel
+        Dim news As New newsCls
+        news.NewsRolling(label, New Uri(feed).AbsoluteUri, 1)
+        Assert.True(Threading.SpinWait.SpinUntil(Function() CStr(label.Tag) = "http://one/", 5000))
+        Assert.Equal("One", label.Text)
+        Assert.True(Threading.SpinWait.SpinUntil(Function() CStr(label.Tag) = "http://two/", 5000))
+    End Sub
+
+    <Fact>
     Public Sub IniSqlMd5AndRijndaelRules()
         Ready()
         Dim ini As String = "[User]" & vbNewLine & "AutoLogin=1" & vbNewLine & "User=abc" & vbNewLine
