@@ -177,6 +177,7 @@ Public Class CustomerTests
         Dim entry As AccAccRowAdd = setFrm.SplitContainer1.Panel2.Controls.OfType(Of AccAccRowAdd).Single()
         Assert.Equal({"Kim", id, "s"}, {entry.txtUserID.Text, CStr(entry.txtUserID.Tag), entry.AccAccRowType})
         slt.Close() : setFrm.Close()
+        WelmeFen.My.MyProject.Forms.sFrame.Hide()
     End Sub
 
     Private Shared Sub Entry(ByVal user As String, ByVal title As String, ByVal type As String, ByVal money As Double, ByVal daysAgo As Integer, Optional ByVal box As String = "", Optional ByVal course As String = "")

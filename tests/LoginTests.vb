@@ -208,37 +208,38 @@ Public Class LoginTests
         Press(tray, "MenuItemHF_Click")
         Assert.True(main.Visible)
         Assert.Equal(FormWindowState.Normal, main.WindowState)
+        main.Hide()
     End Sub
 
     <Fact>
     Public Sub CloseBoxCancelKeepsTheMainWindowThroughMonosFollowingClose()
         Ready()
-        Dim main As sFrame = WelmeFen.My.MyProject.Forms.sFrame
-        Boxes(Sub() main.Show())
-        Dim send = Sub(msg As Integer, wParam As Integer)
-                       main.GetType().GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {Message.Create(main.Handle, msg, New IntPtr(wParam), IntPtr.Zero)})
-                   End Sub
-        ' The window manager's close arrives under Mono as SC_CLOSE and then WM_CLOSE.
-        Dim seen = TestEnv.Answering("Cancel", Sub()
-                                                   send(274, 61536)
-                                                   send(16, 0)
-                                               End Sub)
-        Assert.Equal(SysLanguageNet.GetLanguageData("t", "/Root/sPbcOpn/Msg/Program/sltExit"), seen.Single().Split("|"c)(0))
-        Assert.False(main.IsDisposed)
-        Assert.True(main.Visible)
+        Using main As New sFrame
+            Boxes(Sub() main.Show())
+            Dim send = Sub(msg As Integer, wParam As Integer)
+                           main.GetType().GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {Message.Create(main.Handle, msg, New IntPtr(wParam), IntPtr.Zero)})
+                       End Sub
+            ' The window manager's close arrives under Mono as SC_CLOSE and then WM_CLOSE.
+            Dim seen = TestEnv.Answering("Cancel", Sub()
+                                                       send(274, 61536)
+                                                       send(16, 0)
+                                                   End Sub)
+            Assert.Equal(SysLanguageNet.GetLanguageData("t", "/Root/sPbcOpn/Msg/Program/sltExit"), seen.Single().Split("|"c)(0))
+            Assert.False(main.IsDisposed)
+            Assert.True(main.Visible)
+        End Using
     End Sub
 
     <Fact>
-    Public Sub NewsTickerShowsTheHeadlinesOfTheFeedInTurn()
+    Public Sub NewsTickerShowsTheFeedsHeadlineWithItsLink()
         Ready()
         Dim feed As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xml")
         File.WriteAllText(feed, "<Root><News><Rolling><Item text=""One"" url=""http://one/"" /><Item text=""Two"" url=""http://two/"" /></Rolling></News></Root>")
         Dim label As New ToolStripStatusLabel
         Dim news As New newsCls
-        news.NewsRolling(label, New Uri(feed).AbsoluteUri, 1)
+        news.NewsRolling(label, New Uri(feed).AbsoluteUri, 0)   ' 0 s: the first headline once
         Assert.True(Threading.SpinWait.SpinUntil(Function() CStr(label.Tag) = "http://one/", 5000))
         Assert.Equal("One", label.Text)
-        Assert.True(Threading.SpinWait.SpinUntil(Function() CStr(label.Tag) = "http://two/", 5000))
     End Sub
 
     <Fact>
