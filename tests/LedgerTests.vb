@@ -111,6 +111,26 @@ Public Class LedgerTests
     End Sub
 
     <Fact>
+    Public Sub EditInItsTabSavesTheEntryAndTheLastTabClosesItsHost()
+        LogIn()
+        Dim box As String = NewItem("AccBox", "BoxKey")
+        SaveEntry(box, "z", "12", "lunch")
+        Dim id As String = CStr(Exec("Select Id From AccAccRecord Where BoxKey=@p0", box))
+        Dim main As sFrame = WelmeFen.My.MyProject.Forms.sFrame
+        TestEnv.Answering("", Sub() main.Show())     ' the tabs' host opens in the main window
+        Using list As New AccAccRecord
+            TestEnv.Answering("", Sub() list.RowInfo(id, Nothing, "lunch"))
+        End Using
+        Dim upd As AccAccRowUpd = SysFrm.FrmFind("Frm_AccAccRowUpd_" & id, GatherWealthSysPublicNet.FormClass.checkTypeEnum.Tag)
+        Dim host As Form = upd.SpaceFrm
+        upd.txtTitle.Text = "dinner"
+        TestEnv.Answering("", Sub() upd.SaveAccRowData())
+        Assert.Equal("dinner 12", CStr(Exec("Select Title||' '||eMoney From AccAccRecord Where Id=@p0", id)).Replace(".0", ""))
+        Assert.True(host.IsDisposed)
+        main.Hide()
+    End Sub
+
+    <Fact>
     Public Sub LinkedEntryWritesItsNumberIntoTheChosenRows()
         LogIn()
         Dim box As String = NewItem("AccBox", "BoxKey")
