@@ -27,10 +27,12 @@ Public Class LockSafeCheck
     End Sub
 
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
+        If CloseBoxKept(m, Me) Then Exit Sub
         If (m.Msg = &H112 And m.WParam = &HF060) Then
             If MsgBox(GetLanguageData("text", "/Root/sFrm/LockSafe/Msg/Exit.Confirm"), MsgBoxStyle.YesNo, GetLanguageData("t", "/Root/sFrm/LockSafe/Msg/Exit.Confirm")) = MsgBoxResult.Yes Then
                 ExitApp()
             Else
+                CloseBoxKeep(Me)
                 Exit Sub
             End If
         End If

@@ -92,6 +92,20 @@ Module MainMod
             LinkLabelRightFit(eCtl)
         Next
     End Sub
+    ''' <summary>
+    ''' Mono turns the window manager's close into SC_CLOSE followed by WM_CLOSE (16): a form that
+    ''' stays open on SC_CLOSE calls CloseBoxKeep, and its WndProc drops that WM_CLOSE when
+    ''' CloseBoxKept says so.
+    ''' </summary>
+    Private ReadOnly CloseBoxKeptFrms As New List(Of Form)
+    Public Sub CloseBoxKeep(ByVal eFrm As Form)
+        If Not eFrm.IsHandleCreated Then Exit Sub
+        CloseBoxKeptFrms.Add(eFrm)
+        eFrm.BeginInvoke(Sub() CloseBoxKeptFrms.Remove(eFrm))
+    End Sub
+    Public Function CloseBoxKept(ByVal m As Message, ByVal eFrm As Form) As Boolean
+        Return m.Msg = 16 AndAlso CloseBoxKeptFrms.Remove(eFrm)
+    End Function
     Public Sub RunBin(ByVal ComStrOpen As String, Optional ByVal runType As Integer = 0)
         With SysLoad
             .Tag = "Frm_SysLoad"

@@ -58,16 +58,8 @@ Partial Public Class sFrame
     ' 屏蔽了窗体的大小获取
     '  如果单击关闭按钮会出现提示框，和添加对话框
 #Region "窗体的煽动样式"
-    ''' <summary>
-    ''' Mono turns the window manager's close into SC_CLOSE followed by WM_CLOSE (16); a close kept
-    ''' open below also drops that WM_CLOSE.
-    ''' </summary>
-    Private CloseBoxKept As Boolean
     Protected Overrides Sub WndProc(ByRef m As Message)
-        If m.Msg = 16 And CloseBoxKept Then
-            CloseBoxKept = False
-            Exit Sub
-        End If
+        If CloseBoxKept(m, Me) Then Exit Sub
         ' 274 and 61536 are WM_SYSCOMMAND and SC_CLOSE, sent by the title-bar close button,
         ' Alt+F4 and the system menu. Only that close request is intercepted; every other
         ' message goes straight to the base handler.
@@ -83,20 +75,16 @@ Partial Public Class sFrame
                     ' Reuses the hide menu item's handler, and Exit Sub drops the close
                     ' message so the window is hidden instead of closed.
                     HeadMenuHideSFrame.PerformClick()
-                    KeepCloseBox()
+                    CloseBoxKeep(Me)
                     Exit Sub
                 Case Else
                     ' Cancel, or dismissing the dialog, drops the message and the window stays
                     ' open.
-                    KeepCloseBox()
+                    CloseBoxKeep(Me)
                     Exit Sub
             End Select
         End If
         MyBase.WndProc(m)
-    End Sub
-    Private Sub KeepCloseBox()
-        CloseBoxKept = True
-        BeginInvoke(Sub() CloseBoxKept = False)
     End Sub
 #End Region
 

@@ -212,7 +212,7 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub CloseBoxCancelKeepsTheMainWindowThroughMonosFollowingClose()
+    Public Sub CloseBoxRefusalKeepsTheMainAndLockWindowsThroughMonosFollowingClose()
         Ready()
         Using main As New sFrame
             Boxes(Sub() main.Show())
@@ -227,6 +227,15 @@ Public Class LoginTests
             Assert.Equal(SysLanguageNet.GetLanguageData("t", "/Root/sPbcOpn/Msg/Program/sltExit"), seen.Single().Split("|"c)(0))
             Assert.False(main.IsDisposed)
             Assert.True(main.Visible)
+        End Using
+        Using lock As New LockSafeCheck     ' the lock window's close box: No keeps it, and the program locked
+            Boxes(Sub() lock.Show())
+            TestEnv.Answering("No", Sub()
+                                        For Each wm In {New With {.m = 274, .w = 61536}, New With {.m = 16, .w = 0}}
+                                            lock.GetType().GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lock, {Message.Create(lock.Handle, wm.m, New IntPtr(wm.w), IntPtr.Zero)})
+                                        Next
+                                    End Sub)
+            Assert.False(lock.IsDisposed)
         End Using
     End Sub
 
