@@ -143,6 +143,8 @@ Public Class myDataBase
         If m.Msg = 274 And m.WParam = 61536 Then  '修正右上角关闭
             Select Case OpenFromFrm
                 Case "/config", "/welcome"
+                    ' ExitApp's Application.Exit raises Closing, which must not run ExitApp again.
+                    OpenFromFrm = ""
                     ExitApp()    '退出程序
             End Select
         End If
