@@ -1,29 +1,6 @@
-Imports System.Data.SQLite
 Imports System.Windows.Forms.DataVisualization.Charting
 ''' <summary>Account sets, books, banks, types, projects and the balance warning; each test uses a new PassID.</summary>
 Public Class AccountSetTests
-    Private Shared Sub LogIn()
-        TestEnv.Init()
-        Threading.SpinWait.SpinUntil(Function() LocalConn.SqliteConn IsNot Nothing, 60000)
-        MainMod.SoftCultureSet()
-        Settings.LoginUser.PassID = 770000 + New Random().Next(99999)
-        Settings.LoginUser.sseOpen = 0
-        Directory.CreateDirectory(Application.StartupPath & "\User\DayAccount\" & Settings.LoginUser.PassID)
-        Settings.UserSoftSettingLoad()
-        Settings.UserSoftConfigLoad()
-    End Sub
-
-    Private Shared Function Exec(ByVal sql As String, ParamArray v() As Object) As Object
-        Using cmd As New SQLiteCommand(sql, LocalConn.SqliteConn)
-            For i As Integer = 0 To v.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, v(i)) : Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
-    Private Shared Function Press(ByVal f As Object, ByVal handler As String, Optional ByVal answer As String = "") As List(Of String)
-        Return TestEnv.Answering(answer, Sub() f.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty}))
-    End Function
-
     Private Shared Function AddSet(ByVal title As String) As String
         Using f As New AccBoxAdd With {.toDialog = 1}
             f.txtTitle.Text = title

@@ -1,4 +1,3 @@
-Imports System.Data.SQLite
 ''' <summary>Customers (UserAdd, UserManage, UserUpd, UserSlt), their charts, the summary, the log viewer and list
 ''' sorting. Each test logs in as a new PassID, so it sees only its own rows.</summary>
 Public Class CustomerTests
@@ -14,13 +13,6 @@ Public Class CustomerTests
         Settings.UserSoftSettingLoad()
         Settings.UserSoftConfigLoad()
     End Sub
-
-    Private Shared Function Exec(ByVal sql As String, ParamArray v() As Object) As Object
-        Using cmd As New SQLiteCommand(sql, LocalConn.SqliteConn)
-            For i As Integer = 0 To v.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, v(i)) : Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
 
     Private Shared Sub Press(ByVal f As Object, ByVal handler As String)
         f.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})

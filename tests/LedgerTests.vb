@@ -1,4 +1,3 @@
-Imports System.Data.SQLite
 ''' <summary>Ledger entries: a new entry (AccAccRowAdd), the entry list and its search, linked entries, the report,
 ''' the accounts list (AccAcc) and its remark editor. Each test logs in as a new PassID, so it sees only its own rows.</summary>
 Public Class LedgerTests
@@ -8,24 +7,6 @@ Public Class LedgerTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Threading.Thread.CurrentThread.CurrentCulture = Culture     ' LogIn's program culture ends with the test
     End Sub
-
-    Private Shared Sub LogIn()
-        TestEnv.Init()
-        ' Init returns at once while another class's Init still runs; it opens the database last.
-        Threading.SpinWait.SpinUntil(Function() LocalConn.SqliteConn IsNot Nothing, 60000)
-        MainMod.SoftCultureSet()
-        Settings.LoginUser.PassID = 770000 + Rnd.Next(99999)
-        Directory.CreateDirectory(Application.StartupPath & "\User\DayAccount\" & Settings.LoginUser.PassID)
-        Settings.UserSoftSettingLoad()
-        Settings.UserSoftConfigLoad()
-    End Sub
-
-    Private Shared Function Exec(ByVal sql As String, ParamArray v() As Object) As Object
-        Using cmd As New SQLiteCommand(sql, LocalConn.SqliteConn)
-            For i As Integer = 0 To v.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, v(i)) : Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
 
     ''' <summary>A row of table (an account set, a bank account or a client) of the logged-in user; returns its key.</summary>
     Private Shared Function NewItem(ByVal table As String, ByVal keyField As String, Optional ByVal title As String = "") As String

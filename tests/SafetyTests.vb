@@ -1,10 +1,6 @@
 ''' <summary>Preferences, column settings, data encryption, login password, profile, idle auto-safe and backup, with
 ''' the rules they rest on. Each test registers and logs in its own user.</summary>
 Public Class SafetyTests
-    Private Shared Function Press(ByVal f As Object, ByVal handler As String, Optional ByVal answer As String = "") As List(Of String)
-        Return TestEnv.Answering(answer, Sub() f.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty}))
-    End Function
-
     ''' <summary>The program's default form instances (My.Forms).</summary>
     Private Shared ReadOnly Property Frm As WelmeFen.My.MyProject.MyForms
         Get

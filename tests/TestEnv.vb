@@ -42,6 +42,32 @@ Public Module TestEnv
         ConnMod.ConnOpen(1)
     End Sub
 
+    ''' <summary>Logs in as a new PassID (plain data), with that user's settings and folder.</summary>
+    Public Sub LogIn()
+        Init()
+        ' Init returns at once while another class's Init still runs; it opens the database last.
+        SpinWait.SpinUntil(Function() LocalConn.SqliteConn IsNot Nothing, 60000)
+        MainMod.SoftCultureSet()
+        Settings.LoginUser.PassID = 770000 + New Random().Next(99999)
+        Settings.LoginUser.sseOpen = 0
+        Directory.CreateDirectory(Application.StartupPath & "\User\DayAccount\" & Settings.LoginUser.PassID)
+        Settings.UserSoftSettingLoad()
+        Settings.UserSoftConfigLoad()
+    End Sub
+
+    ''' <summary>The first column of the first row of a parameterised query (@p0, @p1, …) on the local database.</summary>
+    Public Function Exec(ByVal sql As String, ParamArray v() As Object) As Object
+        Using cmd As New System.Data.SQLite.SQLiteCommand(sql, LocalConn.SqliteConn)
+            For i As Integer = 0 To v.Length - 1 : cmd.Parameters.AddWithValue("@p" & i, v(i)) : Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Runs a form's own (private) event handler as its button does, answering message boxes; returns their texts.</summary>
+    Public Function Press(ByVal f As Object, ByVal handler As String, Optional ByVal answer As String = "") As List(Of String)
+        Return Answering(answer, Sub() f.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty}))
+    End Function
+
     ''' <summary>Runs body while every message box that opens is answered with the button whose text starts with answer (or the first one).</summary>
     Public Function Answering(ByVal answer As String, ByVal body As Action) As List(Of String)
         Dim seen As New List(Of String)
