@@ -10,7 +10,8 @@ Public Class About
         Me.TextBoxDescription.Text = My.Application.Info.Description
     End Sub
     Private Function AboutToolStripText() As String
-        Return sFrame.AboutToolStripMenuItem.Text & " " & My.Application.Info.Title
+        ' The menu caption without its access key and dots: "关于(&A) ..." gives "关于".
+        Return Trim(System.Text.RegularExpressions.Regex.Replace(sFrame.AboutToolStripMenuItem.Text, "\(&.\)|&|\.\.\.", "")) & " " & My.Application.Info.Title
     End Function
     Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
         Me.Close()

@@ -26,8 +26,8 @@ Public Class AccAccInfo
         If ConnMod.PostRsRows("Update AccAcc Set Remark ='" & strExp & "' Where Id='" & SysPublicMod.SysPublic.SafeRequest(Id, 1, 0) & "' ") <> 0 Then
             MsgBox(SysLanguageNet.GetLanguageData("text", "/Root/sPbcOpn/Msg/Save.Ok"), MsgBoxStyle.OkOnly, SysLanguageNet.GetLanguageData("t", "/Root/sPbcOpn/Msg/Save.Ok"))
 
-            fromFrm.ListView1.Items(ItemKey).SubItems.Item(fromFrm.ListView1.Columns.IndexOfKey("HeaderRemark")).Text = strExp
-            ConnMod.LogSaveData("Acc.Acc.Exp", BoxTitle & ":" & UserTitle, Id, strExp)
+            fromFrm.ListView1.Items(ItemKey).SubItems.Item(fromFrm.ListView1.Columns.IndexOfKey("HeaderRemark")).Text = txtExp.Text
+            ConnMod.LogSaveData("Acc.Acc.Exp", BoxTitle & ":" & UserTitle, Id, txtExp.Text)
             Me.Close()
         Else
             MsgBox(SysLanguageNet.GetLanguageData("text", "/Root/sPbcOpn/sData/Save.Data.Err"), MsgBoxStyle.OkOnly, SysLanguageNet.GetLanguageData("t", "/Root/sPbcOpn/sData/Save.Data.Err"))

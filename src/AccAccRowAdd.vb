@@ -245,6 +245,7 @@ Public Class AccAccRowAdd
 
         sqlStr = sqlStrAcc & sqlStrRow & sqlStrAccUpd & sqlSqlBank & sqlStrmemoPub & sqlStrNow
         BatchSql(sqlStr)
+        memoIdArr = ""
         MsgBox(SysLanguageNet.GetLanguageData("text", "/Root/sFrm/AccRow/Msg/Save.Ok.Add"), MsgBoxStyle.OkOnly, SysLanguageNet.GetLanguageData("t", "/Root/sFrm/AccRow/Msg/Save.Ok.Add"))
         '打印凭证材料 
         Dim accP As New AccRowContentPrint

@@ -128,7 +128,7 @@ Public Class AccBook
         loadListView = True
     End Function
 
-    Private Sub ListViewBook_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ListViewBook_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListViewBook.KeyUp
         Dim mList As ListView = sender
         With mList
             If .SelectedItems.Count > 0 Then
@@ -217,6 +217,7 @@ Public Class AccBook
                         .TopLevel = False '将子窗体设置成非顶级控件
                         .Dock = DockStyle.Fill
                         .AccBookKey = AccKey '把操作对象数组传送到操作页面
+                        .dataAccBook = dataAccBook
                         .Text = Me.Text & ":" & ListViewBook.SelectedItems(AccKey).SubItems(1).Text
                         .Tag = FrmTag
                         .SpaceFrm = spaceFrm

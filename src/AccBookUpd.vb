@@ -33,9 +33,9 @@ Public Class AccBookUpd
         Dim title, remark, RowGUID, tag As String
 
         ' txtIcoPathOld holds the path shown at load, so the IcoPath column is rewritten only when
-        ' the displayed path has changed. Otherwise UpdIco stays empty and the stored icon is
-        ' kept.
-        If txtIcoPathOld.Text <> txtIcoPath.Text Then
+        ' the displayed path has changed or 系统默认 is picked. Otherwise UpdIco stays empty and the
+        ' stored icon is kept.
+        If txtIcoPathOld.Text <> txtIcoPath.Text Or RadioIcoDef.Checked Then
             fileIco = txtIcoPath.Text
             fileIcoRel = SysPublic.LClearStr(txtIcoPath.Tag, ".")
             If RadioIcoSelf.Checked And (Not SysPublic.IsBlank(fileIco)) And (Not SysPublic.IsBlank(fileIcoRel)) Then

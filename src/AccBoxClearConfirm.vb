@@ -47,6 +47,11 @@ Public Class AccBoxClearConfirm
                     Call AccBoxClear.ListViewClear(reFrmObj, sKey)
                 End If
             Next
+            If delAccBoxBase.Checked Then
+                '清除、重新加载主菜单账套定义
+                sFrame.ClearToolsMenuAccBox()
+                sFrame.CreatToolsMenuAccBox()
+            End If
             ' With neither box checked nothing is deleted, but this message still shows.
             MsgBox(SysLanguageNet.GetLanguageData("text", "/Root/sFrm/AccBoxClearCfm/Msg/Clear.Ok"), MsgBoxStyle.OkOnly, SysLanguageNet.GetLanguageData("t", "/Root/sFrm/AccBoxClearCfm/Msg/Clear.Ok"))
             Me.Close()

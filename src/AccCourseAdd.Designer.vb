@@ -97,7 +97,6 @@ Partial Class AccCourseAdd
         '
         Me.txtFKey.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.txtFKey.FormattingEnabled = True
-        Me.txtFKey.ItemHeight = 12
         Me.txtFKey.Location = New System.Drawing.Point(99, 38)
         Me.txtFKey.Name = "txtFKey"
         Me.txtFKey.Size = New System.Drawing.Size(244, 20)

@@ -107,7 +107,7 @@ Public Class AccCourseAdd
                         .Name = CueKey
                         .Tag = Layer
                     End With
-                    ArrCue(0).Nodes.Add(NewNode)
+                    If ArrCue.Length = 0 Then .Nodes.Add(NewNode) Else ArrCue(0).Nodes.Add(NewNode)
                 End With
             End If
             Call Me.Close()

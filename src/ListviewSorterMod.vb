@@ -17,6 +17,9 @@ Module ListviewSorterMod
         lv.Sorting = sort_order
         lv.ListViewItemSorter = New ListViewComparer(e.Column, sort_order)
         lv.Sort()
+        ' Dropped once sorted: a reload adds each row before its cells are filled, which a kept
+        ' sorter would sort on empty text, so a reloaded list comes in the query's order.
+        lv.ListViewItemSorter = Nothing
     End Sub
 
     ''' <summary>

@@ -191,7 +191,7 @@ Public Class Login
                 DefUserIniWords = SysNetMod.SysNet.AscxDecrypt(SysPublicMod.SysFile.GetFileWords(file))
                 DefUserName = Trim(EnDecrypt.DecryptMyStr(SysPublicMod.SysFile.ConfigIni(DefUserIniWords, "User")))
                 DefUserPwd = Trim(EnDecrypt.DecryptMyStr(SysPublicMod.SysFile.ConfigIni(DefUserIniWords, "Pwd")))
-                username.Items.Add(New GwItem(DefUserName, DefUserName, file, "", ""))
+                If SysPublicMod.SysPublic.IsBlank(DefUserName) = False Then username.Items.Add(New GwItem(DefUserName, DefUserName, file, "", ""))
             Next
         End If
     End Sub

@@ -154,7 +154,11 @@ Module MainMod
     Public Sub BackupBin()
         ' The target name carries a time stamp, and the copy overwrites an existing file, so two
         ' backups with the same stamp leave only the later one.
-        IO.File.Copy(LocalConn.UserDataBaseFile(), SysPublic.SysFilePath(SoftLocationSetting.BackupPath) + "\database_" + SysPublic.DateTimeSNoStrTwo() + ".bak", True)
+        ' File.Copy keeps the database's write time, which Mono also gives as the creation time that
+        ' the backup list and the auto-clean read, so the copy is stamped with the time it was made.
+        Dim BackupFile As String = SysPublic.SysFilePath(SoftLocationSetting.BackupPath) + "\database_" + SysPublic.DateTimeSNoStrTwo() + ".bak"
+        IO.File.Copy(LocalConn.UserDataBaseFile(), BackupFile, True)
+        IO.File.SetLastWriteTime(BackupFile, Now)
     End Sub
     Public Function checkDataSeeKey() As Boolean
         ' The key check is asked once per login session. OK sets sseKeycheckPass so later calls
@@ -618,9 +622,9 @@ Module MainMod
     Public Function SexT(ByVal Sex As String)
         ' Any value other than "0", "1" or "-1" returns Nothing.
         Select Case Sex
-            Case "0"
-                Return GetLanguageData("Caption", "/Root/sPbcOpn/sData/Sex/b")
             Case "1"
+                Return GetLanguageData("Caption", "/Root/sPbcOpn/sData/Sex/b")
+            Case "0"
                 Return GetLanguageData("Caption", "/Root/sPbcOpn/sData/Sex/g")
             Case "-1"
                 Return GetLanguageData("Caption", "/Root/sPbcOpn/sData/Sex/un")

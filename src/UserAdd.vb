@@ -184,7 +184,7 @@ Public Class UserAdd
             End If
 
             Dim sUserID
-            sUserID = GetRsRows("Select Max(UserID) From AccUser")
+            sUserID = GetRsRows("Select Max(UserID) From (Select UserID From AccUser Union All Select UserID From AccAccRecord) T")
             Dim sNewUserID As Long
             If IsArray(sUserID) Then
                 If SysPublic.IsBlank(sUserID(0, 0).ToString) = False Then

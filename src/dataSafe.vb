@@ -117,6 +117,7 @@ Public Class dataSafe
                         ' keeps the plain data key rather than the wrapped one.
                         LoginUser.sseOpen = sseOpen
                         LoginUser.sseKey = sKey
+                        LoginUser.sseKeycheckPass = True
                         Me.Close()
                         ' The log entry is still written after Close, because Close does not end
                         ' this method.
@@ -141,6 +142,7 @@ Public Class dataSafe
                     MsgBox(GetLanguageData("text", "/Root/sFrm/dataSafe/Msg/Save.Ok"), MsgBoxStyle.OkOnly, GetLanguageData("t", "/Root/sFrm/dataSafe/Msg/Save.Ok"))
                     LoginUser.sseOpen = sseOpen
                     LoginUser.sseKey = newKey
+                    LoginUser.sseKeycheckPass = True
                     Me.Close()
                     LogSaveData("Safe.Data", "Safe.Data.Open", "", Now) ' 日志点记录 , 开启强加密
                 Else

@@ -201,6 +201,7 @@ Public Class myData
             End If
 
             LoginUser.PetName = PetName
+            sFrame.ToolStripStatusUserInfo.Text = LoginUser.PetName & "(" & LoginUser.UserName & "/" & LoginUser.PassID & ")"
             LoginUser.Birthday = Birthday
             LoginUser.Sex = Sex
             LoginUser.UserFace = UserFace

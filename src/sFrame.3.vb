@@ -522,6 +522,7 @@ Partial Public Class sFrame
     End Sub
     '在线访问点击事件
     Private Sub ToolStripStatusAd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripStatusAd.Click
+        On Error Resume Next
         Dim eUrl As String : eUrl = Me.ToolStripStatusAd.Tag
         ' Nothing is opened while the status label's Tag holds no URL.
         If IsBlank(eUrl) = False Then

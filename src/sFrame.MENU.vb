@@ -94,6 +94,9 @@ Partial Public Class sFrame
         '-- 初始化窗体
         CreatMdiPage()
         MdiPage.Visible = False
+        ' Mono activates a child picked from the 窗口 list, or clicked, through its MdiClient, which
+        ' raises the child's Activated but not MdiChildActivate: both keep the tab strip in step.
+        AddHandler Controls.OfType(Of MdiClient)().First().ControlAdded, Sub(s, ce) AddHandler DirectCast(ce.Control, Form).Activated, AddressOf sFrame_MdiChildActivate
 
         CreatToolsMenuAccBox()
         '-- 初始化菜单语言

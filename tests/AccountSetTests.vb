@@ -10,7 +10,7 @@ Public Class AccountSetTests
     End Function
 
     Private Shared Sub AddRecord(ByVal box As String, ByVal day As Integer, ByVal mType As String, ByVal money As Double, Optional ByVal user As String = "U", Optional ByVal bank As String = "", Optional ByVal handler As String = "")
-        Exec("Insert Into AccAccRecord(PassID,UserID,UserTitle,AccDay,BoxKey,BankKey,handlerKey,mType,eMoney) Values(@p0,@p1,@p1,@p2,@p3,@p4,@p5,@p6,@p7)",
+        Exec("Insert Into AccAccRecord(PassID,UserID,UserTitle,AccDay,BoxKey,BankKey,handlerKey,mType,eMoney) Values(@p0,unicode(@p1),@p1,@p2,@p3,@p4,@p5,@p6,@p7)",
              Settings.LoginUser.PassID, user, New Date(2020, 3, day).ToShortDateString, box, bank, handler, mType, money)
     End Sub
 
@@ -137,7 +137,7 @@ Public Class AccountSetTests
         LogIn()
         Dim tree As New TreeView
         Dim add = Sub(parent As String, title As String)
-                      Using f As New AccCourseAdd With {.FromObj = If(parent = "root", Nothing, tree)}
+                      Using f As New AccCourseAdd With {.FromObj = tree}
                           f.txtFKey.Items.Add(New GwItem("root", "root", 0, "", ""))
                           f.LoadCueTree("root", f.txtFKey)
                           f.txtFKey.SelectedIndex = f.txtFKey.Items.Cast(Of GwItem).ToList().FindIndex(Function(i) i.value = parent)
@@ -147,8 +147,8 @@ Public Class AccountSetTests
                   End Sub
         add("root", "Top")
         Dim top As String = CStr(Exec("Select cueKey From AccCourse Where PassID=@p0 And Title='Top'", Settings.LoginUser.PassID))
+        Assert.Equal("Top", tree.Nodes(top).Text)
         Using c As New AccCourse
-            c.LoadCueTree("root", tree)
             add(top, "Kid")
             Assert.Equal("Kid", tree.Nodes(top).Nodes(0).Text)
             Assert.Equal(2, CInt(Exec("Select Layer From AccCourse Where FcueKey=@p0", top)))

@@ -42,7 +42,9 @@ Public Class CustomerTests
         LogIn()
         Dim face As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
         Using b As New Drawing.Bitmap(4, 4) : b.Save(face) : End Using
-        Dim before As Long = CLng(If(Exec("Select Max(UserID) From AccUser"), 0))
+        ' A deleted customer's entries keep his number, so the next customer is numbered above them.
+        Dim before As Long = Math.Max(666666, Val(SysPublicClass.ClearNullValue(Exec("Select Max(UserID) From AccUser")))) + 5
+        Exec("Insert Into AccAccRecord(PassID,UserID) Values(@p0,@p1)", Settings.LoginUser.PassID, before)
         Dim id As String = AddUser("Ann", face:=face)
         Assert.True(CLng(id) > before)
         Dim faceRes As String = CStr(Exec("Select UserFace From AccUser Where UserID=@p0", id))

@@ -70,7 +70,7 @@ Public Class LedgerTests
         LogIn()
         Dim box As String = NewItem("AccBox", "BoxKey"), otherBox As String = NewItem("AccBox", "BoxKey")
         For Each d As Date In {#9/9/2026#, #9/10/2026#, #9/30/2026 11:00:00 PM#, #10/1/2026#}
-            SaveEntry(box, "z", "10", "paid " & d.Day, day:=d)
+            SaveEntry(box, "z", CStr(d.Day), "paid " & d.Day, day:=d)
         Next
         SaveEntry(box, "z", "10", "other", day:=#9/20/2026#)
         SaveEntry(otherBox, "z", "10", "paid elsewhere", day:=#9/20/2026#)
@@ -84,6 +84,9 @@ Public Class LedgerTests
             ' "all that match" (print/Excel all) reads every row; the list one page at a time.
             Dim all As DataTable = f.LoadDataTable("", "", trem, 0, 2, 1)
             Assert.Equal("paid 10,paid 30,paid 9", String.Join(",", all.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Title"))).OrderBy(Function(s) s)))
+            all.DefaultView.Sort = "AccEMoney"        ' as a click on the 金额 header sorts the grid: by value
+            Dim money = all.DefaultView.Cast(Of DataRowView).Select(Function(r) CDbl(r("AccEMoney"))).ToList()
+            Assert.Equal(money.OrderBy(Function(m) m), money)
             f.LoadDBList(trem, 0, 2)
             Assert.Equal(2, CType(f.MultiColHeaderDgv1.DataSource, DataTable).Rows.Count)
             f.LoadDBList(trem, 1, 2)
@@ -117,7 +120,12 @@ Public Class LedgerTests
         Dim box As String = NewItem("AccBox", "BoxKey")
         For Each t In {"bill one", "bill two", "bill three"} : SaveEntry(box, "ys", "40", t) : Next
         Dim ids As String = Exec("Select group_concat(Id) From AccAccRecord Where BoxKey=@p0 And Title<>'bill three'", box)
-        SaveEntry(box, "s", "80", "paid bills", memoIds:=ids)
+        Using f As New AccAccRowAdd With {.AccBoxKey = box, .AccAccRowType = "s", .memoIdArr = ids}
+            For Each t In {"paid bills", "tip"}     ' the form's next entry is a plain one: the link went with its save
+                f.txtMoney.Text = "80" : f.txtTitle.Text = t
+                TestEnv.Answering("", Sub() f.SaveAccRowData())
+            Next
+        End Using
         Dim sno As String = Exec("Select SNo From AccAccRecord Where BoxKey=@p0 And Title='paid bills'", box)
         Assert.Equal(2, CInt(Exec("Select count(*) From AccAccRecord Where BoxKey=@p0 And memoSNo=@p1", box, sno)))
         Assert.Equal("", SysPublicClass.ClearNullValue(Exec("Select memoSNo From AccAccRecord Where BoxKey=@p0 And Title='bill three'", box)))

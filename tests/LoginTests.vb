@@ -159,10 +159,15 @@ Public Class LoginTests
         Dim folder As String = SysPublic.SysFilePath(Settings.SoftLocationSetting.BackupPath)
         Dim before As Integer = Directory.GetFiles(folder, "database_*.bak").Length
         Threading.Thread.Sleep(1100)
+        ' A database untouched for longer than the auto-clean age: its backup carries the time it was made.
+        File.SetLastWriteTime(LocalConn.UserDataBaseFile(), Now.AddDays(-1 - Settings.SoftLocationSetting.AutoDelBackupDay))
         MainMod.BackupBin()
         Dim made = Directory.GetFiles(folder, "database_*.bak")
         Assert.Equal(before + 1, made.Length)
-        Assert.Equal(New FileInfo(LocalConn.UserDataBaseFile()).Length, New FileInfo(made.OrderBy(Function(x) File.GetLastWriteTime(x)).Last()).Length)
+        Dim newest As String = made.OrderBy(Function(x) Path.GetFileName(x)).Last()
+        Assert.Equal(New FileInfo(LocalConn.UserDataBaseFile()).Length, New FileInfo(newest).Length)
+        WelmeFen.My.MyProject.Forms.Backup.DelFiles(folder)
+        Assert.True(File.Exists(newest))
     End Sub
 
     <Fact>

@@ -24,9 +24,9 @@ Namespace GatherWealthSysPublicNet
                         Next
                         p.SaveAs(New IO.FileInfo(dlg.FileName))
                     End Using
-                    MsgBox(LanguageMsgOk, MsgBoxStyle.Information)
+                    MsgBox(LanguageMsgOk, MsgBoxStyle.Information, Application.ProductName)
                 Catch ex As Exception
-                    MsgBox(LanguageMsgErr & If(LanguageMsgErrDescription = 1, vbCrLf & ex.Message, ""), MsgBoxStyle.Exclamation)
+                    MsgBox(LanguageMsgErr & If(LanguageMsgErrDescription = 1, vbCrLf & ex.Message, ""), MsgBoxStyle.Exclamation, Application.ProductName)
                 End Try
             End Using
         End Sub

@@ -34,14 +34,14 @@ Namespace GatherWealthSysPublicNet
             Setting = gwPrintPageSetup.ClassPageSetup.ReadSetting(configFile, StartupPathV, "PrintCfg_Grid_" & ePage)
             If Setting Is Nothing OrElse (Setting.All(Function(v) v >= 0) AndAlso Setting(0) > 0 AndAlso Setting(1) > 0) Then Return True
             Setting = Nothing
-            MsgBox(ErrPrintSettingV, MsgBoxStyle.Exclamation)
+            MsgBox(ErrPrintSettingV, MsgBoxStyle.Exclamation, Application.ProductName)
             Return False
         End Function
 
         ''' <summary>quietly = 1 prints on the default printer at once; otherwise the print dialog asks first.</summary>
         Public Sub Print(ByVal quietly As Integer)
             Using doc As PrintDocument = Document()
-                If Not doc.PrinterSettings.IsValid Then MsgBox(ErrNoPrinterV, MsgBoxStyle.Exclamation) : Return
+                If Not doc.PrinterSettings.IsValid Then MsgBox(ErrNoPrinterV, MsgBoxStyle.Exclamation, Application.ProductName) : Return
                 If quietly = 1 Then doc.Print() : Return
                 Using dlg As New PrintDialog With {.Document = doc, .UseEXDialog = True}
                     If dlg.ShowDialog() = DialogResult.OK Then doc.Print()
@@ -91,7 +91,7 @@ Namespace GatherWealthSysPublicNet
                 Dim drawRow = Sub(cells As IEnumerable(Of String), font As Font)
                                   Dim x As Single = m.Left
                                   For Each t In cells.Select(Function(s, c) New With {s, c})
-                                      g.DrawString(Fit(g, t.s, font, widths(t.c) - 4), font, Brushes.Black, x, y + 2)
+                                      g.DrawString(Fit(g, t.s, font, widths(t.c) - fontSize * 2 / 3), font, Brushes.Black, x, y + 2)
                                       x += widths(t.c)
                                   Next
                                   y += h

@@ -38,7 +38,7 @@ Namespace gwPrintPageSetup
                     ini.WriteINI(key, Keys(i), values(i), configFile)
                 Next
             Catch ex As InvalidPrinterException
-                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, Application.ProductName)
             End Try
         End Sub
     End Class
