@@ -8,10 +8,10 @@ Namespace GatherWealthSysPublicNet
             Return New XmlDom()
         End Function
 
-        ''' <summary>Attribute key of the first node at xpath ("" when the node lacks it or no node matches).</summary>
+        ''' <summary>Attribute key of the first node at xpath ("" when the node lacks it); raises an error when no node matches.</summary>
         Public Shared Function GetXmlDocData(ByVal doc As Object, ByVal key As String, ByVal xpath As String) As String
             Dim n As XmlNode = DirectCast(doc, XmlDom).Doc.SelectSingleNode(xpath)
-            If n Is Nothing Then Return ""
+            If n Is Nothing Then Throw New XmlException("No node " & xpath)
             Return GetXmlDocItemData(n, key)
         End Function
 
