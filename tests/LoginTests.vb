@@ -9,22 +9,15 @@ Public Class LoginTests
     ''' <summary>Runs body, answering each message box with its first button; returns the boxes' texts.</summary>
     Private Shared Function Boxes(ByVal body As Action) As List(Of String)
         Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If f.GetType.Name = "MessageBoxForm" Then
-                                       seen.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                                       f.Controls.OfType(Of Button).First().PerformClick()
-                                       Exit For
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            body()
-        Finally
-            t.Stop()
-        End Try
+        TestEnv.Ticking(50, Sub(t)
+                                For Each f As Form In Application.OpenForms
+                                    If f.GetType.Name = "MessageBoxForm" Then
+                                        seen.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                                        f.Controls.OfType(Of Button).First().PerformClick()
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub, body)
         Return seen
     End Function
 

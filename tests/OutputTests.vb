@@ -48,18 +48,11 @@ Public Class OutputTests
 
     ''' <summary>Runs body while a timer hands each other open window (a dialog) to answer.</summary>
     Private Shared Sub WithDialog(ByVal answer As Action(Of Form), ByVal body As Action)
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If f.Modal AndAlso f.GetType.Name <> "MessageBoxForm" Then t.Stop() : answer(f) : Exit For
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            body()
-        Finally
-            t.Stop()
-        End Try
+        TestEnv.Ticking(100, Sub(t)
+                                 For Each f As Form In Application.OpenForms
+                                     If f.Modal AndAlso f.GetType.Name <> "MessageBoxForm" Then t.Stop() : answer(f) : Exit For
+                                 Next
+                             End Sub, body)
     End Sub
     Private Shared Function Find(Of T As Control)(ByVal c As Control) As IEnumerable(Of T)
         Dim found As New List(Of T)

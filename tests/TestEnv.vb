@@ -71,28 +71,33 @@ Public Module TestEnv
     ''' <summary>Runs body while every message box that opens is answered with the button whose text starts with answer (or the first one).</summary>
     Public Function Answering(ByVal answer As String, ByVal body As Action) As List(Of String)
         Dim seen As New List(Of String)
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If f.GetType.Name = "MessageBoxForm" Then
-                                       seen.Add(f.Text & "|" & AllText(f))
-                                       Dim btn As Button = Nothing
-                                       For Each c As Control In f.Controls
-                                           If TypeOf c Is Button AndAlso (btn Is Nothing OrElse c.Text.StartsWith(answer)) Then btn = c
-                                       Next
-                                       If btn IsNot Nothing Then btn.PerformClick() Else f.Close()
-                                       Exit For
-                                   End If
-                               Next
-                           End Sub
+        Ticking(50, Sub(t)
+                        For Each f As Form In Application.OpenForms
+                            If f.GetType.Name = "MessageBoxForm" Then
+                                seen.Add(f.Text & "|" & AllText(f))
+                                Dim btn As Button = Nothing
+                                For Each c As Control In f.Controls
+                                    If TypeOf c Is Button AndAlso (btn Is Nothing OrElse c.Text.StartsWith(answer)) Then btn = c
+                                Next
+                                If btn IsNot Nothing Then btn.PerformClick() Else f.Close()
+                                Exit For
+                            End If
+                        Next
+                    End Sub, body)
+        Return seen
+    End Function
+
+    ''' <summary>Runs body while a timer calls tick every interval milliseconds, to answer the windows body opens.</summary>
+    Public Sub Ticking(ByVal interval As Integer, ByVal tick As Action(Of System.Windows.Forms.Timer), ByVal body As Action)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = interval}
+        AddHandler t.Tick, Sub() tick(t)
         t.Start()
         Try
             body()
         Finally
             t.Stop()
         End Try
-        Return seen
-    End Function
+    End Sub
     Private Function AllText(ByVal f As Control) As String
         Dim s As String = ""
         For Each c As Control In f.Controls
