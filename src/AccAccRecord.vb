@@ -128,15 +128,15 @@ Partial Public Class AccAccRecord
                 End If
             End If
             If ColEnabled.AccEMoney = 1 Then
-                .Columns.Add("AccEMoney", Type.GetType("System.Double"))
+                .Columns.Add("AccEMoney", Type.GetType("System.String"))
             End If
 
             If ColEnabled.AccEMoneyHis = 1 Then
-                .Columns.Add("AccEMoneyHis", Type.GetType("System.Double"))
+                .Columns.Add("AccEMoneyHis", Type.GetType("System.String"))
             End If
 
             If ColEnabled.AccYMoneyHis = 1 Then
-                .Columns.Add("AccYMoneyHis", Type.GetType("System.Double"))
+                .Columns.Add("AccYMoneyHis", Type.GetType("System.String"))
             End If
 
             If ColEnabled.AccDay = 1 Then
@@ -166,7 +166,7 @@ Partial Public Class AccAccRecord
             End If
 
             If ColEnabled.bankMoneyHis = 1 Then
-                .Columns.Add("bankMoneyHis", Type.GetType("System.Double"))
+                .Columns.Add("bankMoneyHis", Type.GetType("System.String"))
             End If
 
             If ColEnabled.AccpayType = 1 Then

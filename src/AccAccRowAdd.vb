@@ -245,7 +245,6 @@ Public Class AccAccRowAdd
 
         sqlStr = sqlStrAcc & sqlStrRow & sqlStrAccUpd & sqlSqlBank & sqlStrmemoPub & sqlStrNow
         BatchSql(sqlStr)
-        memoIdArr = ""
         MsgBox(SysLanguageNet.GetLanguageData("text", "/Root/sFrm/AccRow/Msg/Save.Ok.Add"), MsgBoxStyle.OkOnly, SysLanguageNet.GetLanguageData("t", "/Root/sFrm/AccRow/Msg/Save.Ok.Add"))
         '打印凭证材料 
         Dim accP As New AccRowContentPrint
@@ -433,6 +432,7 @@ L0:
         Me.txtExplain.Text = ""
         Me.txtExp1.Text = ""
         Me.txtExp2.Text = ""
+        memoIdArr = ""
         Me.txtExp3.Text = ""
         Me.txtAccDay.Value = Now
         Me.RadioAcc.Checked = True

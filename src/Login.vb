@@ -106,6 +106,8 @@ Public Class Login
 
     Private Sub Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel.Click
         If Not SysPublicMod.SysFrm.FrmIsOpen("sFrame", FormClass.checkTypeEnum.Name) Then
+            ' ExitApp's Application.Exit raises Closing, which must not End inside it.
+            RemoveHandler Me.FormClosing, AddressOf Login_Closeing
             MainMod.ExitApp()
         Else
             Me.Close()

@@ -44,15 +44,15 @@ Module SysLanguageNet
         End If
     End Function
     ''' <summary>
-    ''' Parses package text already held in memory. LanguageXmlDoc is replaced before parsing, so
-    ''' after a failure it holds the unparsed document while LanguageFileWord keeps the previous
-    ''' text.
+    ''' Parses package text already held in memory. After a failure LanguageXmlDoc is loaded back
+    ''' from LanguageFileWord, which keeps the text last applied.
     ''' </summary>
     Sub LanguageWordToXmlDoc(eWord As String)
         LanguageXmlDoc = SysXml.CreateXmlDoc
         LanguageXmlDoc.async = False
         If LanguageXmlDoc.loadXML(eWord) = False Then
             MsgBox("Err.LanguagePackage", MsgBoxStyle.Critical, "err")
+            LanguageXmlDoc.loadXML(LanguageFileWord)
         Else
             LanguageFileWord = eWord
         End If

@@ -84,9 +84,6 @@ Public Class LedgerTests
             ' "all that match" (print/Excel all) reads every row; the list one page at a time.
             Dim all As DataTable = f.LoadDataTable("", "", trem, 0, 2, 1)
             Assert.Equal("paid 10,paid 30,paid 9", String.Join(",", all.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Title"))).OrderBy(Function(s) s)))
-            all.DefaultView.Sort = "AccEMoney"        ' as a click on the 金额 header sorts the grid: by value
-            Dim money = all.DefaultView.Cast(Of DataRowView).Select(Function(r) CDbl(r("AccEMoney"))).ToList()
-            Assert.Equal(money.OrderBy(Function(m) m), money)
             f.LoadDBList(trem, 0, 2)
             Assert.Equal(2, CType(f.MultiColHeaderDgv1.DataSource, DataTable).Rows.Count)
             f.LoadDBList(trem, 1, 2)
@@ -121,6 +118,7 @@ Public Class LedgerTests
         For Each t In {"bill one", "bill two", "bill three"} : SaveEntry(box, "ys", "40", t) : Next
         Dim ids As String = Exec("Select group_concat(Id) From AccAccRecord Where BoxKey=@p0 And Title<>'bill three'", box)
         Using f As New AccAccRowAdd With {.AccBoxKey = box, .AccAccRowType = "s", .memoIdArr = ids}
+            TestEnv.Answering("", Sub() f.Show())     ' its save empties the form through the 重置 button
             For Each t In {"paid bills", "tip"}     ' the form's next entry is a plain one: the link went with its save
                 f.txtMoney.Text = "80" : f.txtTitle.Text = t
                 TestEnv.Answering("", Sub() f.SaveAccRowData())

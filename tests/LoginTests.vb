@@ -176,6 +176,17 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub BrokenTemporaryLanguageUpdateKeepsTheLanguageInUse()
+        Ready()
+        Dim before As String = Msg("/Root/sFrm/AccRow/Msg/Save.Ok.Add")
+        Using f As New EditLanguage
+            f.LanguageTxt.Text = "<Root><broken"
+            Assert.Contains("Err.LanguagePackage", Press(f, "BtnReNew_Click"))     ' 临时更新 > Yes
+        End Using
+        Assert.Equal(before, Msg("/Root/sFrm/AccRow/Msg/Save.Ok.Add"))
+    End Sub
+
+    <Fact>
     Public Sub DailySettingsCheckIsSkippedWhenAlreadyAskedToday()
         Ready()
         Settings.SoftFilePath.OnlineUpdateIni = Application.StartupPath & "\Bin\Update.ini"

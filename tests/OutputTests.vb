@@ -130,6 +130,43 @@ Public Class OutputTests
     End Sub
 
     <Fact>
+    Public Sub EntryListPageAndSelectionExportHoldTheListedRowsWithTheirAmounts()
+        TestEnv.LogIn()
+        Dim box As String = "K" & Guid.NewGuid.ToString("N")
+        TestEnv.Exec("Insert Into AccBox(BoxKey,Title,PassID) Values(@p0,@p0,@p1)", box, Settings.LoginUser.PassID)
+        For Each t In {"rent|120.5", "food|3"}
+            Using f As New AccAccRowAdd With {.AccBoxKey = box, .AccAccRowType = "z"}
+                f.txtTitle.Text = t.Split("|"c)(0) : f.txtMoney.Text = t.Split("|"c)(1)
+                TestEnv.Answering("", Sub() f.SaveAccRowData())
+            End Using
+        Next
+        Using rec As New AccAccRecord
+            rec.LoadDBList("", 0, 20)
+            rec.MultiColHeaderDgv1.ClearSelection()     ' as a click on one row leaves it alone selected
+            rec.MultiColHeaderDgv1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Title").Value) = "food").Selected = True
+            For Each menuItem In {rec.WorkMenuExcelPage, rec.WorkMenuExcelSlt}     ' 导出Excel > 当前页, 所选
+                Dim item As ToolStripMenuItem = menuItem
+                Dim xlsx As String = Path.Combine(Path.GetTempPath(), "OutT_" & Guid.NewGuid.ToString("N") & ".xlsx")
+                TestEnv.Answering("", Sub() WithDialog(Sub(f)
+                                                          Find(Of ComboBox)(f).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = xlsx
+                                                          Press(f, "Save")
+                                                      End Sub, Sub() item.PerformClick()))
+                Using pkg As New ExcelPackage(New FileInfo(xlsx))
+                    Dim ws = pkg.Workbook.Worksheets(1), rows As New List(Of String)
+                    For r As Integer = 2 To ws.Dimension.End.Row
+                        Dim row As Integer = r
+                        rows.Add(String.Join(" ", Enumerable.Range(1, ws.Dimension.End.Column).Select(Function(c) ws.Cells(row, c).Text)))
+                    Next
+                    Assert.Contains(rows, Function(x) x.Contains("food") AndAlso x.Contains(" 3"))
+                    Assert.Equal(If(item Is rec.WorkMenuExcelPage, 2, 1), rows.Count)
+                    If rows.Count = 2 Then Assert.Contains(rows, Function(x) x.Contains("rent") AndAlso x.Contains("120.5"))
+                End Using
+                File.Delete(xlsx)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CopyPutsSelectedRowsOrTheCellOnTheClipboard()
         LogIn()
         Settings.UserSoftSettings.CopyOkMsg = 1

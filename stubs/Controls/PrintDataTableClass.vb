@@ -66,23 +66,24 @@ Namespace GatherWealthSysPublicNet
             g.PageUnit = GraphicsUnit.Point
             Dim m As New RectangleF(b.X * 0.72F, b.Y * 0.72F, b.Width * 0.72F, b.Height * 0.72F)
             If widths Is Nothing Then
-                Using f As New Font(FontFamily.GenericSansSerif, 9), fb As New Font(f, FontStyle.Bold)
-                    ' Each column as wide as its longest text; when they don't fit across the page, the columns and the
-                    ' type shrink together down to 5 points, then the widest columns give way (their texts cut short).
-                    widths = Enumerable.Range(0, cols).Select(Function(c) Data.Rows.Cast(Of DataRow).Select(Function(r) g.MeasureString(Convert.ToString(r(c)), f).Width).
-                        DefaultIfEmpty(0).Max()).ToArray()
-                    For c As Integer = 0 To cols - 1
-                        widths(c) = Math.Max(widths(c), g.MeasureString(Data.Columns(c).Caption, fb).Width) + 6
-                    Next
-                    Dim k As Single = Math.Max(5 / 9, Math.Min(1, m.Width / Math.Max(1, widths.Sum())))
-                    widths = widths.Select(Function(w) w * k).ToArray()
-                    fontSize = 9 * k
-                    Dim cap As Single = widths.DefaultIfEmpty(0).Max()
-                    Do While cap > 10 AndAlso widths.Sum(Function(w) Math.Min(w, cap)) > m.Width
-                        cap -= 1
-                    Loop
-                    widths = widths.Select(Function(w) Math.Min(w, cap)).ToArray()
-                End Using
+                ' Each column as wide as its longest text, measured in the type that prints it; when they don't fit across
+                ' the page, the type shrinks down to 5 points, then the widest columns give way (their texts cut short).
+                Dim measure = Function(size As Single) As Single()
+                                  Using f As New Font(FontFamily.GenericSansSerif, size), fb As New Font(f, FontStyle.Bold)
+                                      Return Enumerable.Range(0, cols).Select(Function(c) Math.Max(Data.Rows.Cast(Of DataRow).Select(Function(r) g.MeasureString(Convert.ToString(r(c)), f).Width).
+                                          DefaultIfEmpty(0).Max(), g.MeasureString(Data.Columns(c).Caption, fb).Width) + size * 2 / 3).ToArray()
+                                  End Using
+                              End Function
+                fontSize = 9 : widths = measure(fontSize)
+                Do While fontSize > 5 AndAlso widths.Sum() > m.Width
+                    fontSize = Math.Max(5, Math.Min(fontSize - 0.25F, fontSize * m.Width / widths.Sum()))
+                    widths = measure(fontSize)
+                Loop
+                Dim cap As Single = widths.DefaultIfEmpty(0).Max()
+                Do While cap > 10 AndAlso widths.Sum(Function(w) Math.Min(w, cap)) > m.Width
+                    cap -= 1
+                Loop
+                widths = widths.Select(Function(w) Math.Min(w, cap)).ToArray()
             End If
             Using f As New Font(FontFamily.GenericSansSerif, fontSize), fb As New Font(f, FontStyle.Bold)
                 Dim h As Single = f.SizeInPoints * 2
@@ -109,9 +110,9 @@ Namespace GatherWealthSysPublicNet
             e.HasMorePages = rowIndex < Data.Rows.Count
         End Sub
 
-        ''' <summary>s, cut short with "…" when wider than w.</summary>
+        ''' <summary>s, cut short with "…" when wider than w (w = a column's width less its padding, give or take rounding).</summary>
         Private Shared Function Fit(ByVal g As Graphics, ByVal s As String, ByVal f As Font, ByVal w As Single) As String
-            If g.MeasureString(s, f).Width <= w Then Return s
+            If g.MeasureString(s, f).Width <= w + 0.01F Then Return s
             Do While s.Length > 0 AndAlso g.MeasureString(s & "…", f).Width > w
                 s = s.Remove(s.Length - 1)
             Loop
