@@ -9,14 +9,14 @@ Public Class LedgerTests
     End Sub
 
     ''' <summary>A row of table (an account set, a bank account or a client) of the logged-in user; returns its key.</summary>
-    Private Shared Function NewItem(ByVal table As String, ByVal keyField As String, Optional ByVal title As String = "") As String
+    Friend Shared Function NewItem(ByVal table As String, ByVal keyField As String, Optional ByVal title As String = "") As String
         Dim key As String = If(keyField = "UserID", CStr(Rnd.Next(100000, 999999)), "K" & Guid.NewGuid().ToString("N"))
         Exec("Insert Into " & table & "(" & keyField & "," & If(keyField = "UserID", "PetName", "Title") & ",PassID) Values(@p0,@p1,@p2)", key, If(title = "", key, title), Settings.LoginUser.PassID)
         Return key
     End Function
 
     ''' <summary>Fills the entry form as a user does and saves it as its 保存 button does; returns the message boxes seen.</summary>
-    Private Shared Function SaveEntry(ByVal box As String, ByVal type As String, ByVal money As String, ByVal title As String, Optional ByVal user As String = "", Optional ByVal bank As String = "", Optional ByVal day As Date = Nothing, Optional ByVal memoIds As String = "") As List(Of String)
+    Friend Shared Function SaveEntry(ByVal box As String, ByVal type As String, ByVal money As String, ByVal title As String, Optional ByVal user As String = "", Optional ByVal bank As String = "", Optional ByVal day As Date = Nothing, Optional ByVal memoIds As String = "") As List(Of String)
         Using f As New AccAccRowAdd With {.AccBoxKey = box, .AccAccRowType = type, .memoIdArr = memoIds}
             f.txtUserID.Tag = user : f.txtMoney.Text = money : f.txtTitle.Text = title
             If day <> Nothing Then f.txtAccDay.Value = day

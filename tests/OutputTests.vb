@@ -65,6 +65,13 @@ Public Class OutputTests
     Private Shared Sub Press(ByVal f As Form, ByVal caption As String)
         Find(Of Button)(f).First(Function(b) b.Text.Replace("&", "") = caption).PerformClick()
     End Sub
+    ''' <summary>The export's save dialog answered: save as file.</summary>
+    Private Shared Function SaveAs(ByVal file As String) As Action(Of Form)
+        Return Sub(f)
+                   Find(Of ComboBox)(f).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                   Press(f, "Save")
+               End Sub
+    End Function
 
     <Fact>
     Public Sub PrintBreaksTheRowsIntoPages()
@@ -110,10 +117,7 @@ Public Class OutputTests
             Dim lv As ListView = frm.ListView1
             lv.Columns.Add("Name", "名称") : lv.Columns.Add("Remark", "简介")
             lv.Items.Add("甲").SubItems.Add("one") : lv.Items.Add("乙").SubItems.Add("two")
-            Dim msgs = TestEnv.Answering("", Sub() WithDialog(Sub(f)
-                                                                   Find(Of ComboBox)(f).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = xlsx
-                                                                   Press(f, "Save")
-                                                               End Sub, Sub() frm.BtnToExcel.PerformClick()))
+            Dim msgs = TestEnv.Answering("", Sub() WithDialog(SaveAs(xlsx), Sub() frm.BtnToExcel.PerformClick()))
             Assert.Equal(1, msgs.Count)
         Finally
             frm.Dispose()
@@ -132,14 +136,8 @@ Public Class OutputTests
     <Fact>
     Public Sub EntryListPageAndSelectionExportHoldTheListedRowsWithTheirAmounts()
         TestEnv.LogIn()
-        Dim box As String = "K" & Guid.NewGuid.ToString("N")
-        TestEnv.Exec("Insert Into AccBox(BoxKey,Title,PassID) Values(@p0,@p0,@p1)", box, Settings.LoginUser.PassID)
-        For Each t In {"rent|120.5", "food|3"}
-            Using f As New AccAccRowAdd With {.AccBoxKey = box, .AccAccRowType = "z"}
-                f.txtTitle.Text = t.Split("|"c)(0) : f.txtMoney.Text = t.Split("|"c)(1)
-                TestEnv.Answering("", Sub() f.SaveAccRowData())
-            End Using
-        Next
+        Dim box As String = LedgerTests.NewItem("AccBox", "BoxKey")
+        LedgerTests.SaveEntry(box, "z", "120.5", "rent") : LedgerTests.SaveEntry(box, "z", "3", "food")
         Using rec As New AccAccRecord
             rec.LoadDBList("", 0, 20)
             rec.MultiColHeaderDgv1.ClearSelection()     ' as a click on one row leaves it alone selected
@@ -147,10 +145,7 @@ Public Class OutputTests
             For Each menuItem In {rec.WorkMenuExcelPage, rec.WorkMenuExcelSlt}     ' 导出Excel > 当前页, 所选
                 Dim item As ToolStripMenuItem = menuItem
                 Dim xlsx As String = Path.Combine(Path.GetTempPath(), "OutT_" & Guid.NewGuid.ToString("N") & ".xlsx")
-                TestEnv.Answering("", Sub() WithDialog(Sub(f)
-                                                          Find(Of ComboBox)(f).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = xlsx
-                                                          Press(f, "Save")
-                                                      End Sub, Sub() item.PerformClick()))
+                TestEnv.Answering("", Sub() WithDialog(SaveAs(xlsx), Sub() item.PerformClick()))
                 Using pkg As New ExcelPackage(New FileInfo(xlsx))
                     Dim ws = pkg.Workbook.Worksheets(1), rows As New List(Of String)
                     For r As Integer = 2 To ws.Dimension.End.Row
