@@ -30,7 +30,7 @@ Partial Public Class AccAccRecord
             Dim iValue As String = Trim(SysPublicMod.SysPublic.ClearNullValue(sList(i)))
             ' With no title given, the tab reads "(id)Title", e.g. id 12 titled Rent gives
             ' "(12)Rent". A given title is shared by every selected record.
-            If SysPublicMod.SysPublic.IsBlank(frmTitle) Then
+            If SysPublicMod.SysPublic.IsBlank(frmTitle) AndAlso IsNumeric(iValue) Then
                 frmTag = "(" & iValue & ")"
                 '关联数据表读取
                 frmTag &= eObj.Rows(SysPublicMod.MultiColHeader.MultiColHeaderDgvDataToRowIndex(eObj, "id", iValue)).Cells("Title").Value
