@@ -147,7 +147,7 @@ Public Class AccAccRowAdd
         Dim AcceMoneyRed As Integer = 0 '红冲标识
         If RadioAccRed.Checked = True Then
             AcceMoneyRed = 1
-            AcceMoney = -AcceMoney
+            If Not SysPublic.IsBlank(AcceMoney) Then AcceMoney = -AcceMoney
         Else
             AcceMoneyRed = 0
         End If
@@ -303,7 +303,7 @@ L0:
         If clientUserObj.UnitPrice > 0 And SysPublic.IsBlank(Trim(txtMoney.Text)) Then
             Me.txtMoney.Text = clientUserObj.UnitPrice
         End If
-        Dim toolTip1 As New ToolTip
+        Static toolTip1 As New ToolTip
         toolTip1.SetToolTip(txtUserID, clientUserObj.UserID)
 
         sFrame.BringToFront()
