@@ -28,7 +28,7 @@ Public Class AccBankAnalyse
         txtBoxKey.SelectedIndex = 0
 
         '自动
-        If UserSoftSettings.AutoAnalyse = 1 Then BtnBegin.PerformClick()
+        If UserSoftSettings.AutoAnalyse = 1 Then accBankRankList()
 
         '加载语言文件
         LoadFrmLanguage()
@@ -127,7 +127,7 @@ Public Class AccBankAnalyse
                 " From AccAccRecord where " & accTypeWhere & txtBoxKeyWhere & " (AccAccRecord.AccDay Between '" & FormatSqlDateTime(SysPublic.SafeRequest(txtDateStart.Text, 1, 0)) & "' And '" & FormatSqlDateTime(SysPublic.SafeRequest(txtDateEnd.Text, 1, 0)) & "') And AccAccRecord.PassId='" & SysPublic.SafeRequest(LoginUser.PassID, 1, 0) & "' Group By BankKey) as p On p.KeyField=AccBank.BankKey order by eSum Desc"
 
             rs = GetRsRows(rs_Sql)
-            Dim nMoney As Long
+            Dim nMoney As Double
             Dim nTitle As String
             If IsArray(rs) Then
                 For i = 0 To UBound(rs, 2)
