@@ -7,7 +7,7 @@ Public Class AccBookAdd
         Dim aryData(2) As Object
         Dim openFileDlg As New OpenFileDialog
         openFileDlg.DefaultExt = "*.bmp;*.ico;*.gif;*.jpeg;*.jpg;*.png"
-        openFileDlg.Filter = "All Image Files(*.bmp;*.ico;*.gif;*.jpeg;*.jpg;*.png)|*.bmp;*.ico;*.gif;*.jpeg;*.jpg;*.png|Windows Bitmap(*.bmp)|*.bmp|Windows Icon(*.ico)|*.ico|Graphics Interchange Format (*.gif)|(*.gif)|JPEG File Interchange Format (*.jpg)|*.jpg;*.jpeg|Portable Network Graphics (*.png)|*.png"
+        openFileDlg.Filter = "All Image Files(*.bmp;*.ico;*.gif;*.jpeg;*.jpg;*.png)|*.bmp;*.ico;*.gif;*.jpeg;*.jpg;*.png|Windows Bitmap(*.bmp)|*.bmp|Windows Icon(*.ico)|*.ico|Graphics Interchange Format (*.gif)|*.gif|JPEG File Interchange Format (*.jpg)|*.jpg;*.jpeg|Portable Network Graphics (*.png)|*.png"
         If openFileDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim fileName As String = Path.GetFileNameWithoutExtension(openFileDlg.FileName)
             Dim FileExt As String = Path.GetExtension(openFileDlg.FileName)
