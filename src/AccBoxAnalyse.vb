@@ -42,7 +42,7 @@ Public Class AccBoxAnalyse
             ' The dates above must be set before this click, because both chart methods read the
             ' pickers. With AutoAnalyse on, the charts are built during Load, before the form
             ' first shows.
-            Me.BtnBegin.PerformClick()
+            BtnBegin_Click(Me.BtnBegin, EventArgs.Empty)
         End If
         LoadFrmLanguage()
     End Sub
