@@ -119,12 +119,17 @@ Public Class AccBoxSlt
                     End With
                 Else
                     Dim NowFrmOjb = SysFrm.FrmFind(NowFrmName, FormClass.checkTypeEnum.Tag)
-                    NowFrmOjb.toDialog = 1 '是模式对话框
-                    NowFrmOjb.ShowDialog()
+                    If NowFrmOjb.Visible Then
+                        SysFrm.FrmBringToFront(NowFrmName, FormClass.checkTypeEnum.Tag)
+                    Else
+                        NowFrmOjb.toDialog = 1 '是模式对话框
+                        NowFrmOjb.ShowDialog()
+                    End If
                 End If
-                ' If the user still has no books after the dialog, this call opens the dialog
-                ' again.
-                loadListView() '重新加载
+                ' The list loads again only if the user now has books.
+                If IsArray(GetRsRows(TSQL)) Then
+                    loadListView() '重新加载
+                End If
             End If
         End With
 
