@@ -142,7 +142,7 @@ Public Class AccCourseAdd
                 For li2 = 1 To Layer
                     Str = Str & "　|"
                 Next li2
-                If LCase(Me.Name) = "root" Then
+                If LCase(FKey) = "root" Then
                     Str = ""
                 Else
                     Str = Str & "—"
