@@ -266,21 +266,25 @@ Public Class AccRowContentPrint
         MainMod.PrintLocalReportLanguage(PrintDoc)
         With PrintDoc
             Dim newLocalReport As New LocalReport
-            ' The embedded report is the fallback when no file exists on disk.
-            newLocalReport.ReportEmbeddedResource = "WelmeFen.AccRecordsContent.rdlc"
-            If SysPublic.FileIsExist(ReportFile) Then
-                ' This is set after the embedded resource so that a file on disk, when present, is
-                ' used in place of the built-in layout.
-                newLocalReport.ReportPath = ReportFile
-            End If
-            ' Parameters must be set before printing, because the report reads them when it
-            ' renders.
-            newLocalReport.SetParameters(parameters)
-            ' printDeviceInfo may be Nothing and is passed on unchanged.
-            .Print(newLocalReport, printDeviceInfo)
-            ' A new printer object is created and disposed on every call, so none is kept between
-            ' prints.
-            .Dispose()
+            Try
+                ' The embedded report is the fallback when no file exists on disk.
+                newLocalReport.ReportEmbeddedResource = "WelmeFen.AccRecordsContent.rdlc"
+                If SysPublic.FileIsExist(ReportFile) Then
+                    ' This is set after the embedded resource so that a file on disk, when present, is
+                    ' used in place of the built-in layout.
+                    newLocalReport.ReportPath = ReportFile
+                End If
+                ' Parameters must be set before printing, because the report reads them when it
+                ' renders.
+                newLocalReport.SetParameters(parameters)
+                ' printDeviceInfo may be Nothing and is passed on unchanged.
+                .Print(newLocalReport, printDeviceInfo)
+            Finally
+                newLocalReport.Dispose()
+                ' A new printer object is created and disposed on every call, so none is kept between
+                ' prints.
+                .Dispose()
+            End Try
         End With
     End Function
 End Class

@@ -24,6 +24,7 @@ Namespace Microsoft.Reporting.WinForms
     Public Delegate Function CreateStreamCallback(ByVal name As String, ByVal extension As String, ByVal encoding As System.Text.Encoding, ByVal mimeType As String, ByVal willSeek As Boolean) As Stream
 
     Public Class LocalReport
+        Implements IDisposable
         Public Property ReportEmbeddedResource As String
         Public Property ReportPath As String
         Public ReadOnly Property DataSources As New List(Of ReportDataSource)
@@ -65,6 +66,10 @@ Namespace Microsoft.Reporting.WinForms
                 EmfText.Write(s, lines.Skip(p * perPage).Take(perPage).ToList(), dots("PageWidth"), h, dots("MarginLeft"), top, dots("MarginRight"))
             Next
             warnings = New Warning() {}
+        End Sub
+
+        ''' <summary>Holds nothing unmanaged: the pages live in the caller's streams.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
 
