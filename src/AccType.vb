@@ -265,7 +265,7 @@ Public Class AccType
                     .TopLevel = False
                     .Dock = DockStyle.Fill
                     .AccTypeKey = keyCode
-                    .Text = Me.Text & ":" & ListView1.SelectedItems.Item(keyCode).SubItems.Item(ListView1.Columns.IndexOfKey("HeaderTitle")).Text
+                    .Text = Me.Text & ":" & If(ListView1.Columns.IndexOfKey("HeaderTitle") >= 0, ListView1.SelectedItems.Item(keyCode).SubItems.Item(ListView1.Columns.IndexOfKey("HeaderTitle")).Text, "")
                     .Tag = tForm
                     .SpaceFrm = FrmTmp
                     FrmTmp.PictureBox1.Controls.Add(updFrm)
@@ -415,6 +415,7 @@ Public Class AccType
     Dim SltCellTxt As Object
     Private Sub WorkMenuItemCopyCell_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles WorkMenuItemCopyCell.Click
         Dim mStr As String = SltCellTxt
+        If mStr Is Nothing Then Exit Sub
         ' SltCellTxt holds the text of the cell under the last mouse click on the list.
         Clipboard.SetDataObject(mStr)
         If UserSoftSettings.CopyOkMsg = 1 Then
