@@ -42,7 +42,7 @@ Public Class AccTypeAnalyse
         If UserSoftSettings.AutoAnalyse = 1 Then
             ' This runs before LoadFrmLanguage, so both combo boxes must already have a selection,
             ' because the query reads them.
-            BtnBegin.PerformClick()
+            accBoxUserRankList()
         End If
         LoadFrmLanguage()
     End Sub
