@@ -44,7 +44,7 @@ Public Class AccTypeItemAnalyse
         ' Auto-analyse runs only after both lists have a selection, because accRankList reads
         ' them.
         If UserSoftSettings.AutoAnalyse = 1 Then
-            Me.BtnBegin.PerformClick()
+            Call accRankList()
         End If
         ToolStripStatusLabel1.Image = My.Resources.close1
         Call LoadFrmLanguage()
@@ -165,7 +165,7 @@ Public Class AccTypeItemAnalyse
             ' When the result is not an array, the chart has no points and the legend gets no
             ' total.
             If IsArray(rsAccRank) Then
-                Dim top As Integer = 0
+                Dim top As Double = 0
                 Dim tempDate As Date = CType(Me.txtDateStart.Text, Date)
                 ' Points run from 0 to the day difference inclusive, so a range of the 1st to the
                 ' 10th gives DateDiff 9 and 10 points. If the end is before the start, the
@@ -179,7 +179,7 @@ Public Class AccTypeItemAnalyse
                     ' in the order of the Select list.
                     Dim RecCount As Long = UBound(rsAccRank, 2)
                     For j As Object = 0 To RecCount
-                        Dim eSum As Long = SysPublic.BitValue(rsAccRank(1, j).ToString)
+                        Dim eSum As Double = SysPublic.BitValue(rsAccRank(1, j).ToString)
                         Dim AccDay As Date = SysPublic.ClearNullValue(rsAccRank(0, j))
                         Dim rsAccDaystr As String = AccDay.ToShortDateString()
                         Dim tStr As String = tempDate.AddDays(i).ToShortDateString()
