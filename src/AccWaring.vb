@@ -6,7 +6,7 @@ Public Class AccWaring
         With Me
             ' Puts the window in the bottom-right corner of the screen working area, which
             ' excludes the taskbar.
-            .Location = New Point(My.Computer.Screen.WorkingArea.Width - .Width, My.Computer.Screen.WorkingArea.Bottom - .Height)
+            .Location = New Point(My.Computer.Screen.WorkingArea.Right - .Width, My.Computer.Screen.WorkingArea.Bottom - .Height)
             .TopMost = True
             .Opacity = 50
             .Show()
@@ -94,9 +94,9 @@ Public Class AccWaring
                     LsiListItem.SubItems(.Columns.IndexOfKey("HeaderUserID")).Text = LsiValue2
 
                     LsiListItem.SubItems(.Columns.IndexOfKey("HeadersMoney")).Text = LsiValue3
-                    ' When AccRowZMinus is 1, a minus sign is prepended before CDbl, so a zMoney
+                    ' When AccRowZMinus is 1, the value is negated before CDbl, so a zMoney
                     ' of 30 shows as -30.
-                    LsiListItem.SubItems(.Columns.IndexOfKey("HeaderzMoney")).Text = CDbl(IIf(UserSoftSettings.AccRowZMinus = 1, "-", "") & LsiValue4)
+                    LsiListItem.SubItems(.Columns.IndexOfKey("HeaderzMoney")).Text = CDbl(IIf(UserSoftSettings.AccRowZMinus = 1, -LsiValue4, LsiValue4))
 
                     ' The earlier amount is derived: ysMoney 500 and sMoney 120 show 380. The next
                     ' line does the same with yzMoney and zMoney.
