@@ -162,13 +162,16 @@ Public Class Backup
         If SysPublic.IsBlank(str001) Then Exit Sub
         If MsgBox(Replace(SysLanguageNet.GetLanguageData("text", "/Root/sPbcOpn/Msg/Backup.Restore"), "{$File.Path}", str001, 1, -1, CompareMethod.Text), MsgBoxStyle.YesNo, SysLanguageNet.GetLanguageData("t", "/Root/sPbcOpn/Msg/Backup.Restore")) = vbYes Then
             ' The data file is closed before the copy because it cannot be overwritten while open,
-            ' and it is reopened only after the copy and the message. Keep this order.
+            ' and it is reopened after the copy and the message, or after a failed copy. Keep this order.
             Call SqliteRsInfoCloseDataBase()
-            ' Overwrites the user data file with the chosen backup. The last argument True allows
-            ' the overwrite.
-            Call System.IO.File.Copy(str001, UserDataBaseFile(), True)
-            MsgBox(SysLanguageNet.GetLanguageData("text", "/Root/sPbcOpn/Msg/Restore.Ok"), MsgBoxStyle.OkOnly, SysLanguageNet.GetLanguageData("t", "/Root/sPbcOpn/Msg/Restore.Ok"))
-            Call SqliteRsInfoOpenDataBase()
+            Try
+                ' Overwrites the user data file with the chosen backup. The last argument True allows
+                ' the overwrite.
+                Call System.IO.File.Copy(str001, UserDataBaseFile(), True)
+                MsgBox(SysLanguageNet.GetLanguageData("text", "/Root/sPbcOpn/Msg/Restore.Ok"), MsgBoxStyle.OkOnly, SysLanguageNet.GetLanguageData("t", "/Root/sPbcOpn/Msg/Restore.Ok"))
+            Finally
+                Call SqliteRsInfoOpenDataBase()
+            End Try
         End If
     End Sub
 
