@@ -44,9 +44,12 @@ Public Class DelPassConfirm
             Dim strPass As String = Md5(sPwd, 16).ToString
             Dim dfile As String
 
-            If ConnMod.CheckData("Select PassID From UserPass Where UserName='" & Trim(SysPublic.SafeRequest(User, 1, 0)) & "' And PassWord='" & strPass & "'") = 1 Then
+            Dim bPassOk As Boolean = (ConnMod.CheckData("Select PassID From UserPass Where UserName='" & Trim(SysPublic.SafeRequest(User, 1, 0)) & "' And PassWord='" & strPass & "'") = 1)
+            If bPassOk Then
+                Err.Clear()
                 dfile = UserFile.Substring(0, Len(UserFile) - Len("sdx.dx"))
                 If IO.Directory.Exists(dfile) Then IO.Directory.Delete(dfile, True)
+                If Err.Number <> 0 Then Exit Sub
             Else
                 MsgBox(SysLanguageNet.GetLanguageData("text", "/Root/sFrm/Login/Msg.Frm/Err.3"), 0, SysLanguageNet.GetLanguageData("t", "/Root/sFrm/Login/Msg.Frm/Err.3"))
                 Password.Focus()
