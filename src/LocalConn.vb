@@ -26,6 +26,7 @@ Module LocalConn
             Exit Function
         End If
 
+        On Error GoTo 0
         SqliteConn = New SQLiteConnection("Data Source=" & UserDataBaseFile() & ";Pooling=true;FailIfMissing=false")
 
         If SqliteConn.State <> ConnectionState.Open Then
@@ -57,7 +58,15 @@ Module LocalConn
 
         '多语句批量需要加BEGIN; 开始 以及 COMMIT;  结束
         cmd.CommandText = "BEGIN; " & strSQL & " COMMIT;"
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            If Not SqliteConn.AutoCommit Then
+                cmd.CommandText = "ROLLBACK;"
+                cmd.ExecuteNonQuery()
+            End If
+            Throw
+        End Try
 
     End Function
 
