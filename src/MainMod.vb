@@ -192,7 +192,7 @@ Module MainMod
             ' On cancel with isLoop set, the dialog is shown once more, passing False so it cannot
             ' repeat a third time.
             If isLoop = True Then
-                CheckLoginPwd(False)
+                CheckLoginPwd = CheckLoginPwd(False)
             End If
         End If
     End Function
