@@ -60,9 +60,10 @@ Public Class PrintLocalReport : Implements IDisposable
             End If
 
             Dim warnings() As Warning = Nothing
+            On Error GoTo 0
             m_streams = New List(Of Stream)()
-            ' The renderer calls CreateStream once per page. If rendering fails, the list stays
-            ' empty and PrintBin raises the no-data error.
+            ' The renderer calls CreateStream once per page. If rendering fails, the error is
+            ' raised to the caller.
             report.Render("Image", devInfo, New CreateStreamCallback(AddressOf CreateStream), warnings)
             For Each stream As Stream In m_streams
                   ' Rewinds each stream, because the Metafile built from it in PrintPage reads
@@ -86,6 +87,7 @@ Public Class PrintLocalReport : Implements IDisposable
             ev.Graphics.FillRectangle(Brushes.White, adjustedRect)
             ' Draw the report content. 
             ev.Graphics.DrawImage(pageImage, adjustedRect)
+            pageImage.Dispose()
             ' Prepare for the next page. Make sure we haven't hit the end.
             m_currentPageIndex += 1
             ' Stops after the last rendered page.
