@@ -294,7 +294,7 @@ Public Class RowXSpace
             Case LCase("CourseAdd")
                 lParentFrm.txtcueKey.Items.Clear()
                 eFrm.txtcueKey.Items.Clear()
-                AccBox.txtcueKey.Items.Add(New GwItem(getLanguageData("t", "/Root/sPbcOpn/sData/Root"), "root", 0, "", ""))
+                lParentFrm.txtcueKey.Items.Add(New GwItem(getLanguageData("t", "/Root/sPbcOpn/sData/Root"), "root", 0, "", ""))
                 ' The course list is filled as a tree, starting from the "root" key.
                 AccCourseAdd.LoadCueTree("root", lParentFrm.txtcueKey)
                 lCopyListCls.CopyCueList(lParentFrm, eFrm)
