@@ -34,7 +34,7 @@ L0:
       End Function
 
       Public Function DeStrKey(ByVal eKeyBits As Int32, ByVal eBlockBits As Int32, ByVal ePassWord As String, ByVal eWord As String) As String
-            CreatSysMod()
+            If Not CreatSysMod() Then Return ""
             With SysAES
                   DeStrKey = .DeStrKey(eKeyBits, eBlockBits, ePassWord, eWord)
             End With
