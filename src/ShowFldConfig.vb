@@ -135,9 +135,9 @@ Public Class ShowFldConfig
     End Sub
     Function ShowFldVSltFieldV(Str)
         Select Case LCase(Str)
-            Case 0
+            Case "0"
                 ShowFldVSltFieldV = GetLanguageData("V0", "/Root/sFrm/ShowFldConf/FrmCry/tV")
-            Case 1
+            Case "1"
                 ShowFldVSltFieldV = GetLanguageData("V1", "/Root/sFrm/ShowFldConf/FrmCry/tV")
         End Select
     End Function
