@@ -23,7 +23,7 @@ Public Class Summary
         End With
         ' Draws all charts once on open with the default range, so the designer's placeholder
         ' series are replaced before the user acts.
-        BtnBegin.PerformClick()
+        BtnBegin_Click(BtnBegin, EventArgs.Empty)
         SysNet.FormEffect(Me, "in", Settings.SoftLocationSetting.FrmEffect)
         ' Captions are set here after the first draw. Chart legend and axis texts are read from
         ' the language data inside each drawing routine instead.
