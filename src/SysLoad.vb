@@ -54,8 +54,9 @@ Public Class SysLoad
         If SysPublic.FileIsExist(SoftFilePath.OnlineUpdateIni) = True Then
             ' Skip the update check when the last recorded ask time falls on today's calendar day,
             ' so the check runs at most once per day; a missing file always triggers it.
-            If DateDiff("d", SysFile.ConfigIni(SysFile.GetFileWords(SoftFilePath.OnlineUpdateIni), _
-                        "SoftSettingsUpdateAskTime"), Now()) = 0 Then
+            Dim AskTime As Date
+            If Date.TryParse(CStr(SysFile.ConfigIni(SysFile.GetFileWords(SoftFilePath.OnlineUpdateIni), _
+                        "SoftSettingsUpdateAskTime")), AskTime) AndAlso DateDiff("d", AskTime, Now()) = 0 Then
                 FlagTemp = False
             Else
                 FlagTemp = True
