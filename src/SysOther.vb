@@ -167,7 +167,7 @@ Public Class SysOther
         '窗体特效
         Dim FrmEffectType As String = ""
         ' A non-GwItem entry leaves the effect empty, the same value as the first list entry.
-        Dim FrmEffectTemp As GwItem = TryCast(txtFrmEffect.Items(txtFrmEffect.SelectedIndex), GwItem)
+        Dim FrmEffectTemp As GwItem = TryCast(txtFrmEffect.SelectedItem, GwItem)
         If FrmEffectTemp IsNot Nothing Then
             FrmEffectType = FrmEffectTemp.value
         End If
