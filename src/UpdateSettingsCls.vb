@@ -4,7 +4,7 @@ Public Class UpdateSettingsCls
 	'更新XML資料..................................
 	''//IsShowErr   " ":顯示錯誤訊息 "hiddenerr": 隱藏錯誤訊息
 	Sub UpdateXml(IsShowErr, IsNoCheckEditNumb, IsShowNewMsg, IsShowDownStatus, IsCheckSoftEdit, SoftUpdateIsShowErr)
-		On Error Resume Next
+		On Error GoTo UpdateXmlErr
 		Dim minEdition, DownXML As Object
 		Dim Result As String
 		Dim urlWebClient As New System.Net.WebClient()
@@ -36,7 +36,7 @@ Public Class UpdateSettingsCls
 
 		If doc.loadXML(Temp) = False Then
 			doc = Nothing
-			If LCase(IsShowErr) = "showerr" Then
+			If LCase(IsShowErr) <> "hiddenerr" Then
 				MsgBox(GetLanguageData("text", "/Root/Molds/UpgradeSettings/Msg/Err.0"), vbInformation, GetLanguageData("t", "/Root/Molds/UpgradeSettings/Msg/Err.0"))
 			End If
 			Exit Sub
@@ -145,6 +145,7 @@ Public Class UpdateSettingsCls
 				sFrame.HelpMenuOnlineUpdate.PerformClick()
 			End If
 		End If
+UpdateXmlErr:
 		Application.DoEvents()
 	End Sub
 
