@@ -108,12 +108,15 @@ Public Class UserAdd
             ResObj(2) = destFileName
 
         End If
+        OpenFileDialog1.Dispose()
         Return ResObj
     End Function
     Private Sub sltIcoBin()
         Dim ResArray As Array = sltIco()
-        txtUserFace.Text = ResArray(0)
-        txtUserFace.Tag = ResArray(1)
+        If ResArray(0) IsNot Nothing Then
+            txtUserFace.Text = ResArray(0)
+            txtUserFace.Tag = ResArray(1)
+        End If
     End Sub
 
     Friend Function SaveUserData()
