@@ -6,7 +6,7 @@ Public Class UserAnalyse
         ' SelectedIndex = 0 throws if the filled list is empty.
         txtBoxKeyList(txtBoxKey) : txtBoxKey.SelectedIndex = 0
 
-        If UserSoftSettings.AutoAnalyse = 1 Then BtnBegin.PerformClick()
+        If UserSoftSettings.AutoAnalyse = 1 Then accBankRankList()
         LoadFrmLanguage()
     End Sub
     Public Sub LoadFrmLanguage()
