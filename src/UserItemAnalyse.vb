@@ -25,7 +25,7 @@ Public Class UserItemAnalyse
 
         ' A setting of 1 runs the analysis as soon as the form opens.
         If UserSoftSettings.AutoAnalyse = 1 Then
-            BtnBegin.PerformClick()
+            accRankList()
         End If
         ' close1 is the normal image and close2 is the hover image.
         ToolStripStatusLabel1.Image = My.Resources.close1
