@@ -33,7 +33,7 @@ Public Class UserSlt
                         strWhere = " IsSSE=1 And " & SchType & " = '" & SysSecret.EnStrKey(256, 256, LoginUser.sseKey, KeyWords) & "'"
                         txtIsPrecise.Checked = True
                     Else
-                        strWhere = " IsSSE=0 And " & SchType & " like '%" & KeyWords & "%'"
+                        strWhere = " IsSSE=0 And " & SchType & IIf(txtIsPrecise.Checked, " = '" & KeyWords & "'", " like '%" & KeyWords & "%'")
                     End If
                 Case Else
                     strWhere = SchType & " like '%" & KeyWords & "%'"
