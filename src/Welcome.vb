@@ -140,6 +140,11 @@ Public Class Welcome
         SysNet.FormEffect(Me, "out", Settings.SoftLocationSetting.FrmEffect)
         '删除page-tab项
         sFrame.DelPageTabItem(Me.Tag)
+        Dim BgImage As Image = frmPanel.BackgroundImage
+        If BgImage IsNot Nothing Then
+            frmPanel.BackgroundImage = Nothing
+            BgImage.Dispose()
+        End If
     End Sub
 
     ''' <summary>
