@@ -2,7 +2,7 @@ Imports GatherWealthSysPublicNet
 Imports System.Windows.Forms
 Public Class dataSafeCheck
     Private Sub btnCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheck.Click
-        On Error Resume Next
+        On Error GoTo CheckErr
         Dim sPwd = SysPublic.SafeRequest(txtPwd.Text, 1, 0)
         If SysPublic.IsBlank(sPwd) Then
             MsgBox(SysLanguageNet.GetLanguageData("text", "/Root/sFrm/dataSafe/Msg/Form.Err.1"), 0, SysLanguageNet.GetLanguageData("t", "/Root/sFrm/dataSafe/Msg/Form.Err.1"))
@@ -30,6 +30,10 @@ Public Class dataSafeCheck
         End If
         sFrame.Opacity = 1
         Me.Close()
+        Exit Sub
+CheckErr:
+        MsgBox(Err.Description)
+        txtPwd.Focus()
     End Sub
 
     Private Sub txtPwd_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPwd.KeyDown
