@@ -183,6 +183,7 @@ Public Class myData
                 file_path = ""
             End If
             strUpdateSaveSQL = ",UserFace='" & file_path.Replace("'", "''") & "'"
+            UserFace = file_path
         End If
 
         If SysPublic.IsBlank(PetName) Then
