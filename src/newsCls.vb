@@ -40,6 +40,12 @@ Public Sub NewsRolling(ByRef eObj As Object, ByVal eUrl As String, Optional intS
 
 End Sub
 Private Sub RollingTimer_Tick(ByVal eObj As Object)
+    ' A status-bar label is no control itself; its strip is.
+    Dim ctl As System.Windows.Forms.Control = If(TryCast(eObj.RollingObj, System.Windows.Forms.ToolStripItem)?.Owner, TryCast(eObj.RollingObj, System.Windows.Forms.Control))
+    If ctl IsNot Nothing AndAlso ctl.InvokeRequired Then
+        ctl.BeginInvoke(New System.Threading.TimerCallback(AddressOf RollingTimer_Tick), New Object() {eObj})
+        Return
+    End If
     With eObj
         If .RollingTimerI > .RollingNewsCount - 1 Then .RollingTimerI = 0
         .RollingObj.Text = .RollingNewsList(.RollingTimerI, 0)
