@@ -16,7 +16,7 @@ Partial Public Class sFrame
         HeadMenuFile.Text = SysLanguageNet.GetLanguageData("Caption", "/Root/sSys/sFrame/Menu/File")
         Call SysLanguageNet.SetObjFontGUI(HeadMenuFile, "/Root/sSys/sFrame/Menu/File")
         HeadMenuNewAccount.Text = SysLanguageNet.GetLanguageData("Caption", "/Root/sSys/sFrame/Menu/NewAccount")
-        Call SysLanguageNet.SetObjFontGUI(HeadMenuFile, "/Root/sSys/sFrame/Menu/NewAccount")
+        Call SysLanguageNet.SetObjFontGUI(HeadMenuNewAccount, "/Root/sSys/sFrame/Menu/NewAccount")
 
         HeadMenuHideLock.Text = SysLanguageNet.GetLanguageData("Caption", "/Root/sSys/sFrame/Menu/Lock")
         Call SysLanguageNet.SetObjFontGUI(HeadMenuHideLock, "/Root/sSys/sFrame/Menu/Lock")
@@ -68,7 +68,7 @@ Partial Public Class sFrame
         HeadMenuAccTypeHandlerManage.Text = SysLanguageNet.GetLanguageData("Caption", "/Root/sSys/sFrame/Menu/AccHandlerManage")
         Call SysLanguageNet.SetObjFontGUI(HeadMenuAccTypeHandlerManage, "/Root/sSys/sFrame/Menu/AccHandlerManage")
         HeadMenuAccTypepayType.Text = SysLanguageNet.GetLanguageData("Caption", "/Root/sSys/sFrame/Menu/AccpayTypeGroup")
-        Call SysLanguageNet.SetObjFontGUI(HeadMenuAccTypepayType, "/Root/sSys/sFrame/Menu/AccpayTypeGrou")
+        Call SysLanguageNet.SetObjFontGUI(HeadMenuAccTypepayType, "/Root/sSys/sFrame/Menu/AccpayTypeGroup")
         HeadMenuAccTypepayTypeAdd.Text = SysLanguageNet.GetLanguageData("Caption", "/Root/sSys/sFrame/Menu/AccpayTypeAdd")
         Call SysLanguageNet.SetObjFontGUI(HeadMenuAccTypepayTypeAdd, "/Root/sSys/sFrame/Menu/AccpayTypeAdd")
         HeadMenuAccTypepayTypeManage.Text = SysLanguageNet.GetLanguageData("Caption", "/Root/sSys/sFrame/Menu/AccpayTypeManage")
@@ -83,7 +83,7 @@ Partial Public Class sFrame
         HeadMenuClient.Text = SysLanguageNet.GetLanguageData("Caption", "/Root/sSys/sFrame/Menu/AccUser")
         Call SysLanguageNet.SetObjFontGUI(HeadMenuClient, "/Root/sSys/sFrame/Menu/AccUser")
         HeadMenuClientAdd.Text = SysLanguageNet.GetLanguageData("Caption", "/Root/sSys/sFrame/Menu/AccUserAdd")
-        Call SysLanguageNet.SetObjFontGUI(HeadMenuClientAdd, "/Root/sSys/sFrame/Menu/AccUserAd")
+        Call SysLanguageNet.SetObjFontGUI(HeadMenuClientAdd, "/Root/sSys/sFrame/Menu/AccUserAdd")
         HeadMenuClientManage.Text = SysLanguageNet.GetLanguageData("Caption", "/Root/sSys/sFrame/Menu/AccUserManage")
         Call SysLanguageNet.SetObjFontGUI(HeadMenuClientManage, "/Root/sSys/sFrame/Menu/AccUserManage")
 
