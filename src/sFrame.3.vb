@@ -505,15 +505,13 @@ Partial Public Class sFrame
         LocksFrame()
     End Sub
     ''' <summary>
-    ''' Keeps asking checkDataLock until it returns True, and each retry is one more nested call.
+    ''' Keeps asking checkDataLock until it returns True, retrying in a loop.
     ''' MenuItemMax is clicked only after it returns True.
     ''' </summary>
     Public Sub LocksFrame()
-        If checkDataLock() = False Then
-            LocksFrame()
-        Else
-            SysLoad.MenuItemMax.PerformClick()
-        End If
+        Do While checkDataLock() = False
+        Loop
+        SysLoad.MenuItemMax.PerformClick()
     End Sub
     Private Sub HeadMenuHideSFrame_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HeadMenuHideSFrame.Click
         ' Hidden as well as minimized, so the frame also leaves the taskbar.
