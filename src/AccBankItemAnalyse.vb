@@ -139,10 +139,10 @@ Public Class AccBankItemAnalyse
             ' Points and the legend total are only built when the query returns an array.
             ' Otherwise the chart stays empty and the legend has no total.
             If IsArray(i) Then
-                Dim accResult As Integer = 0
+                Dim accResult As Double = 0
                 Dim K_Day
                 Dim K_i As Long
-                Dim moneyValue As Long
+                Dim moneyValue As Double
                 Dim dateValue As Date
                 ' The picker text is in yyyy-MM-dd form, set in Load.
                 n = CDate(Me.txtDateStart.Text)

@@ -108,10 +108,10 @@ Public Class AccBoxAnalyse
         Dim Rs, Rs2, Rs3, Rs4 As Object
         Dim sSql, sSql2, sSql3, sSql4 As String
         Dim sType, sType2, sType3, sType4 As Series
-        Dim iNo As Integer : Dim dt As DateTime
+        Dim iNo As Double : Dim dt As DateTime
         Dim i As Int64
         Dim rsDay As DateTime : Dim rsay As Object
-        Dim n_j As Object : Dim n_Num As Int64
+        Dim n_j As Object : Dim n_Num As Double
         Dim dtj As DateTime
         With Chart1
             .ChartAreas.Clear()
@@ -378,7 +378,7 @@ Public Class AccBoxAnalyse
             .Legends(0).Font = New Font("", 9, FontStyle.Bold)
             .Series.Clear()
 
-            Dim n_Int As Int64 : Dim sType As Series : Dim i As Integer
+            Dim n_Int As Double : Dim sType As Series : Dim i As Integer
             Dim sSql As String : Dim TopN As Integer
             Dim dSet As DataSet : Dim dataTb As DataTable
             Dim tmpTb As DataTable : Dim row1 As DataRow : Dim cmi As Object : Dim m As Object : Dim n As Object
@@ -428,8 +428,6 @@ Public Class AccBoxAnalyse
                 ' query order.
                 dataTb = tmpTb.DefaultView.ToTable
                 For i = 0 To dataTb.Rows.Count - 1
-                    ' The Double total is converted to Int64, so fractional totals are rounded to
-                    ' whole numbers before plotting.
                     n_Int = dataTb.Rows(i).Item("eSum")
                     UserTitle = dataTb.Rows(i).Item("UserTitle").ToString
                     .Series("daySpline").Points.AddXY(i, n_Int)

@@ -132,12 +132,10 @@ Public Class AccTypeAnalyse
             ' summed amount, largest first. A non-array result shows the error message instead.
             Dim tRows As Object = GetRsRows(InsSQL)
             If IsArray(tRows) Then
-                Dim rVal As Long
+                Dim rVal As Double
                 Dim KeysVal As String
                 For i As Object = 0 To CLng(UBound(tRows, 2))
-                    ' CLng rounds fractions to the nearest whole number, with halves going to
-                    ' even, so 12.5 becomes 12.
-                    rVal = CLng(SysPublic.BitValue(tRows(1, i).ToString))
+                    rVal = SysPublic.BitValue(tRows(1, i).ToString)
                     KeysVal = SysPublic.ClearNullValue(tRows(0, i))
                     ' The series was just cleared, so point i is the one added here.
                     .Series(seriesName).Points.AddXY(i, rVal)

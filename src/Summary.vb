@@ -128,8 +128,8 @@ Public Class Summary
             ' total. The series itself still appears in the legend.
             If IsArray(xRs) Then
                 Dim Rec, RecCount
-                Dim Day As Long, StartDay As Date, DataDay As Date, eSum As Long
-                Dim xSum As Integer = 0
+                Dim Day As Long, StartDay As Date, DataDay As Date, eSum As Double
+                Dim xSum As Double = 0
                 ' The start keeps the picker's time of day. AddDays carries that time along, but
                 ' only the date part is used for labels and matching.
                 StartDay = CDate(txtDateStart.Text)
@@ -176,8 +176,8 @@ Public Class Summary
             xRs = ConnMod.GetRsRows(sSql)
             If IsArray(xRs) Then
                 Dim Rec, RecCount
-                Dim Day As Long, StartDay As Date, DataDay As Date, eSum As Long
-                Dim xSum As Integer = 0
+                Dim Day As Long, StartDay As Date, DataDay As Date, eSum As Double
+                Dim xSum As Double = 0
                 StartDay = CDate(txtDateStart.Text)
                 For Day = 0 To DateDiff("d", StartDay, txtDateEnd.Text)
                     .Series.Item("daySpline2").Points.AddXY(Day, 0)
@@ -211,8 +211,8 @@ Public Class Summary
             xRs = ConnMod.GetRsRows(sSql)
             If IsArray(xRs) Then
                 Dim Rec, RecCount
-                Dim Day As Long, StartDay As Date, DataDay As Date, eSum As Long
-                Dim xSum As Integer = 0
+                Dim Day As Long, StartDay As Date, DataDay As Date, eSum As Double
+                Dim xSum As Double = 0
                 StartDay = CDate(txtDateStart.Text)
                 For Day = 0 To DateDiff("d", StartDay, txtDateEnd.Text)
                     .Series.Item("daySpline3").Points.AddXY(Day, 0)
@@ -243,8 +243,8 @@ Public Class Summary
             xRs = ConnMod.GetRsRows(sSql)
             If IsArray(xRs) Then
                 Dim Rec, RecCount
-                Dim Day As Long, StartDay As Date, DataDay As Date, eSum As Long
-                Dim xSum As Integer = 0
+                Dim Day As Long, StartDay As Date, DataDay As Date, eSum As Double
+                Dim xSum As Double = 0
                 StartDay = CDate(txtDateStart.Text)
                 For Day = 0 To DateDiff("d", StartDay, txtDateEnd.Text)
                     .Series.Item("daySpline4").Points.AddXY(Day, 0)
@@ -317,7 +317,7 @@ Public Class Summary
                 ' plotting.
                 Dim Rs As New DataSet("dsName"), TabHelper As DataTable : TabHelper = Rs.Tables.Add("dataTab")
                 Dim Rec, RecCount
-                Dim NewRow As DataRow, eSum As Long, eTitle As String
+                Dim NewRow As DataRow, eSum As Double, eTitle As String
                 With TabHelper
                     .Columns.Add("eTitle", GetType(System.String))
                     .Columns.Add("eSum", GetType(System.Double))
@@ -340,8 +340,6 @@ Public Class Summary
                 ' display position.
                 Dim Tab As DataTable : Tab = TabHelper.DefaultView.ToTable
                 For RowIndex As Integer = 0 To Tab.Rows.Count - 1
-                    ' The Double column value is converted to Long here, so fractional amounts are
-                    ' plotted rounded to whole numbers.
                     eSum = Tab.Rows(RowIndex).Item("eSum")
                     eTitle = Tab.Rows(RowIndex).Item("eTitle").ToString
                     ' RowIndex is the rank within this record type only, so bars at the same
@@ -367,7 +365,7 @@ Public Class Summary
             If IsArray(xRs) Then
                 Dim Rs As New DataSet("dsName"), TabHelper As DataTable : TabHelper = Rs.Tables.Add("dataTab")
                 Dim Rec, RecCount
-                Dim NewRow As DataRow, eSum As Long, eTitle As String
+                Dim NewRow As DataRow, eSum As Double, eTitle As String
                 With TabHelper
                     .Columns.Add("eTitle", GetType(System.String))
                     .Columns.Add("eSum", GetType(System.Double))
@@ -406,7 +404,7 @@ Public Class Summary
             If IsArray(xRs) Then
                 Dim Rs As New DataSet("dsName"), TabHelper As DataTable : TabHelper = Rs.Tables.Add("dataTab")
                 Dim Rec, RecCount
-                Dim NewRow As DataRow, eSum As Long, eTitle As String
+                Dim NewRow As DataRow, eSum As Double, eTitle As String
                 With TabHelper
                     .Columns.Add("eTitle", GetType(System.String))
                     .Columns.Add("eSum", GetType(System.Double))
@@ -445,7 +443,7 @@ Public Class Summary
             If IsArray(xRs) Then
                 Dim Rs As New DataSet("dsName"), TabHelper As DataTable : TabHelper = Rs.Tables.Add("dataTab")
                 Dim Rec, RecCount
-                Dim NewRow As DataRow, eSum As Long, eTitle As String
+                Dim NewRow As DataRow, eSum As Double, eTitle As String
                 With TabHelper
                     .Columns.Add("eTitle", GetType(System.String))
                     .Columns.Add("eSum", GetType(System.Double))
@@ -521,7 +519,7 @@ Public Class Summary
             If IsArray(xRs) Then
                 Dim Rs As New DataSet("dsName"), TabHelper As DataTable : TabHelper = Rs.Tables.Add("dataTab")
                 Dim Rec, RecCount
-                Dim NewRow As DataRow, eSum As Long, eTitle As String
+                Dim NewRow As DataRow, eSum As Double, eTitle As String
                 With TabHelper
                     .Columns.Add("eTitle", GetType(System.String))
                     .Columns.Add("eSum", GetType(System.Double))
@@ -564,7 +562,7 @@ Public Class Summary
             If IsArray(xRs) Then
                 Dim Rs As New DataSet("dsName"), TabHelper As DataTable : TabHelper = Rs.Tables.Add("dataTab")
                 Dim Rec, RecCount
-                Dim NewRow As DataRow, eSum As Long, eTitle As String
+                Dim NewRow As DataRow, eSum As Double, eTitle As String
                 With TabHelper
                     .Columns.Add("eTitle", GetType(System.String))
                     .Columns.Add("eSum", GetType(System.Double))
@@ -603,7 +601,7 @@ Public Class Summary
             If IsArray(xRs) Then
                 Dim Rs As New DataSet("dsName"), TabHelper As DataTable : TabHelper = Rs.Tables.Add("dataTab")
                 Dim Rec, RecCount
-                Dim NewRow As DataRow, eSum As Long, eTitle As String
+                Dim NewRow As DataRow, eSum As Double, eTitle As String
                 With TabHelper
                     .Columns.Add("eTitle", GetType(System.String))
                     .Columns.Add("eSum", GetType(System.Double))
@@ -642,7 +640,7 @@ Public Class Summary
             If IsArray(xRs) Then
                 Dim Rs As New DataSet("dsName"), TabHelper As DataTable : TabHelper = Rs.Tables.Add("dataTab")
                 Dim Rec, RecCount
-                Dim NewRow As DataRow, eSum As Long, eTitle As String
+                Dim NewRow As DataRow, eSum As Double, eTitle As String
                 With TabHelper
                     .Columns.Add("eTitle", GetType(System.String))
                     .Columns.Add("eSum", GetType(System.Double))

@@ -64,7 +64,7 @@ Public Class UserAnalyse
                 ' column 1 holds eSum.
                 Cols = UBound(RsArray, 2)
                 For iCell = 0 To Cols
-                    Dim eSum As Long = SysPublic.BitValue(RsArray(1, iCell).ToString)
+                    Dim eSum As Double = SysPublic.BitValue(RsArray(1, iCell).ToString)
                     ' The series was just cleared, so iCell also matches the point's index in
                     ' Points.
                     Dim UserTitle As String = SysPublic.ClearNullValue(RsArray(0, iCell)) : .Series("daySpline").Points.AddXY(iCell, eSum)

@@ -141,7 +141,7 @@ Public Class UserItemAnalyse
             ' When the query returns no array, the chart is left empty and the legend shows no
             ' total.
             If IsArray(strTmp) Then
-                Dim amount As Integer = 0
+                Dim amount As Double = 0
                 ' The picker text is turned back into a Date, which relies on the yyyy-MM-dd
                 ' format set in Load.
                 Dim dateBegin As Date = txtDateStart.Text
@@ -161,7 +161,7 @@ Public Class UserItemAnalyse
                     ' Every row is scanned for every day. Rows are matched on the short date
                     ' string, so the time of day in AccDay is ignored.
                     For iTmp = 0 To lastI Step 1
-                        Dim value As Long = SysPublic.BitValue(strTmp(1, iTmp).ToString)
+                        Dim value As Double = SysPublic.BitValue(strTmp(1, iTmp).ToString)
                         Dim dayTmp As Date = SysPublic.ClearNullValue(strTmp(0, iTmp))
                         If dayTmp.ToShortDateString = dateBegin.AddDays(dayi).ToShortDateString Then
                             .Series("daySpline").Points.Item(dayi).SetValueY(value)
