@@ -29,7 +29,7 @@ Public Class AccBankItemAnalyse
         If UserSoftSettings.AutoAnalyse = 1 Then
             ' This runs after both combo boxes have a selection, so the first automatic analysis
             ' has its filters.
-            Me.BtnBegin.PerformClick()
+            Call Me.accRankList()
         End If
         Me.ToolStripStatusLabel1.Image = My.Resources.close1
         Call LoadFrmLanguage()
