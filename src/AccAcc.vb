@@ -691,6 +691,7 @@ Public Class AccAcc
 
     Private Sub WorkMenuItemCopyCell_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles WorkMenuItemCopyCell.Click   '复制当前单元格内容
         Dim ClipTxt As String = SltCellTxt
+        If ClipTxt Is Nothing Then Exit Sub
         Clipboard.SetDataObject(ClipTxt)
         If UserSoftSettings.CopyOkMsg = 1 Then
             Dim txtShows As String

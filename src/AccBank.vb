@@ -398,6 +398,7 @@ Public Class AccBank
     Dim SltCellTxt '单元格的值
     Private Sub WorkMenuItemCopyCell_Click(sender As Object, e As EventArgs) Handles WorkMenuItemCopyCell.Click
         Dim printTxt As String = SltCellTxt
+        If printTxt Is Nothing Then Exit Sub
         Clipboard.SetDataObject(printTxt)
         If Settings.UserSoftSettings.CopyOkMsg = 1 Then
             ' Messages longer than 100 characters are cut to 100 with "..." added.

@@ -761,6 +761,7 @@ Public Class UserManage
     '选择此格
     Private Sub WorkMenuItemCopyCell_Click(sender As Object, e As System.EventArgs) Handles WorkMenuItemCopyCell.Click
         Dim GetString As String = SltCellTxt
+        If GetString Is Nothing Then Exit Sub
         System.Windows.Forms.Clipboard.SetDataObject(GetString)
         If Settings.UserSoftSettings.CopyOkMsg = 1 Then
             Dim xText As String = IIf(GetString.Length > 100, SysPublic.xLeft(GetString, 100) & "...", GetString)
