@@ -443,7 +443,7 @@ Public Class AccAcc
                     ' The minus sign is only for display: with AccRowZMinus = 1, a zMoney of 80
                     ' shows as -80. MoneyZ still adds +80, and the sum line applies the sign
                     ' again.
-                    If UserSoftFn.OpenAccRowZ = 1 Then aryItem.SubItems(.Columns.IndexOfKey("HeaderzMoney")).Text = CDbl(IIf(UserSoftSettings.AccRowZMinus = 1, "-", "") & rsMoneyZ): MoneyZ = MoneyZ + rsMoneyZ
+                    If UserSoftFn.OpenAccRowZ = 1 Then aryItem.SubItems(.Columns.IndexOfKey("HeaderzMoney")).Text = IIf(UserSoftSettings.AccRowZMinus = 1, -1, 1) * rsMoneyZ: MoneyZ = MoneyZ + rsMoneyZ
                     ' The column shows the outstanding receivable, not the raw ysMoney. For
                     ' example, ysMoney 500 and sMoney 200 show 300, and 300 is added to MoneyYS.
                     If UserSoftFn.OpenAccRowYS = 1 Then aryItem.SubItems(.Columns.IndexOfKey("HeaderXysMoney")).Text = rsMoneyYS - rsMoneyS: MoneyYS = MoneyYS + (rsMoneyYS - rsMoneyS)
@@ -489,7 +489,7 @@ Public Class AccAcc
                         End If
                         If UserSoftFn.OpenAccRowZ = 1 Then
                             With SumLine.SubItems(.Columns.IndexOfKey("HeaderzMoney"))
-                                .Text = CDbl(IIf(UserSoftSettings.AccRowZMinus = 1, "-", "") & MoneyZ)
+                                .Text = IIf(UserSoftSettings.AccRowZMinus = 1, -1, 1) * MoneyZ
                                 .BackColor = Color.AntiqueWhite
                                 .Font = New System.Drawing.Font(.Font.FontFamily, .Font.Size, FontStyle.Bold)
                             End With

@@ -304,15 +304,15 @@ Partial Public Class AccAccRecord
                 ' three money columns. LCase makes the match ignore case.
                 Dim mType As String = LCase(SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.mType"), i)))
                 If ColEnabled.AccEMoney = 1 Then
-                    ' The minus sign is joined as text before CDbl. For example, mType "yz" with
-                    ' AccRowZMinus = 1 and a stored "12.5" gives "-12.5", then -12.5.
-                    DtR("AccEMoney") = CDbl(IIf((mType = "z" Or mType = "yz") And UserSoftSettings.AccRowZMinus = 1, "-", "") & SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.eMoney"), i)))
+                    ' The sign is turned over after CDbl. For example, mType "yz" with
+                    ' AccRowZMinus = 1 and a stored "12.5" gives -12.5, and a stored "-12.5" gives 12.5.
+                    DtR("AccEMoney") = IIf((mType = "z" Or mType = "yz") And UserSoftSettings.AccRowZMinus = 1, -1, 1) * CDbl(SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.eMoney"), i)))
                 End If
                 If ColEnabled.AccEMoneyHis = 1 Then
-                    DtR("AccEMoneyHis") = CDbl(IIf((mType = "z" Or mType = "yz") And UserSoftSettings.AccRowZMinus = 1, "-", "") & SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.eMoneyHis"), i)))
+                    DtR("AccEMoneyHis") = IIf((mType = "z" Or mType = "yz") And UserSoftSettings.AccRowZMinus = 1, -1, 1) * CDbl(SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.eMoneyHis"), i)))
                 End If
                 If ColEnabled.AccYMoneyHis = 1 Then
-                    DtR("AccYMoneyHis") = CDbl(IIf((mType = "z" Or mType = "yz") And UserSoftSettings.AccRowZMinus = 1, "-", "") & SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.yMoneyHis"), i)))
+                    DtR("AccYMoneyHis") = IIf((mType = "z" Or mType = "yz") And UserSoftSettings.AccRowZMinus = 1, -1, 1) * CDbl(SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.yMoneyHis"), i)))
                 End If
                 If ColEnabled.Title = 1 Then
                     DtR("Title") = SysPublic.ClearNullValue(LData(SysPublic.ArrIndex(LArr, "AccAccRecord.Title"), i))

@@ -124,9 +124,8 @@ Public Class AccBank
                     Dim Remark As String = SysPublic.xLeft(SysPublic.ClearNullValue(rs(SysPublic.ArrIndex(FS, "Remark"), i)), 100)
                     Dim IsSSE As String = SysPublic.ClearNullValue(rs(SysPublic.ArrIndex(FS, "IsSSE"), i).ToString)
                     Dim sMoney As Double = SysPublic.BitValue(rs(SysPublic.ArrIndex(FS, "sMoney"), i))
-                    ' The minus sign is prefixed as text before the number is converted to Double,
-                    ' so a stored 50 shows as -50 when AccRowZMinus is 1.
-                    Dim zMoney As Double = IIf(Settings.UserSoftSettings.AccRowZMinus = 1, "-", "") & SysPublic.BitValue(rs(SysPublic.ArrIndex(FS, "zMoney"), i))
+                    ' The sign is turned over, so a stored 50 shows as -50 when AccRowZMinus is 1.
+                    Dim zMoney As Double = IIf(Settings.UserSoftSettings.AccRowZMinus = 1, -1, 1) * SysPublic.BitValue(rs(SysPublic.ArrIndex(FS, "zMoney"), i))
                     Dim AddTime As String = SysPublic.ClearNullValue(rs(SysPublic.ArrIndex(FS, "AddTime"), i))
                     Dim LastTime As String = SysPublic.ClearNullValue(rs(SysPublic.ArrIndex(FS, "LastTime"), i))
                     Dim RowGUID As String = SysPublic.ClearNullValue(rs(SysPublic.ArrIndex(FS, "RowGUID"), i))
