@@ -566,10 +566,10 @@ Public Class UserManage
                         QS = " IsSSE=1 And " & sType & " = '" & SysSecret.EnStrKey(256, 256, Settings.LoginUser.sseKey, sKey) & "'" '加密 精确匹配
                         Me.txtIsPrecise.Checked = True '强制精确匹配加密搜索,不然搜索不出来
                     Else
-                        QS = " IsSSE=0 And " & sType & " like '%" & sKey & "%'"
+                        QS = " IsSSE=0 And " & sType & IIf(Me.txtIsPrecise.Checked, " = '" & sKey & "'", " like '%" & sKey & "%'")
                     End If
                 Case Else
-                    QS = sType & " like '%" & sKey & "%'"
+                    QS = sType & IIf(Me.txtIsPrecise.Checked, " = '" & sKey & "'", " like '%" & sKey & "%'")
             End Select
         End If
 

@@ -36,7 +36,7 @@ Public Class UserSlt
                         strWhere = " IsSSE=0 And " & SchType & IIf(txtIsPrecise.Checked, " = '" & KeyWords & "'", " like '%" & KeyWords & "%'")
                     End If
                 Case Else
-                    strWhere = SchType & " like '%" & KeyWords & "%'"
+                    strWhere = SchType & IIf(txtIsPrecise.Checked, " = '" & KeyWords & "'", " like '%" & KeyWords & "%'")
             End Select
         End If
         UserManage.loadListView(ListView1, strWhere, SysPublic.BitValue(txtPage.Text) - 1, SysPublic.BitTrueValue(txtPageSize.Text), 0)
