@@ -251,4 +251,41 @@ Public Class AccountSetTests
             Assert.Equal("Amy;Ben", Labels(a.Chart2.Series("daySpline")))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AutoAnalysisDrawsOnOpenAndKeepsTheCents()
+        LogIn()
+        Dim box As String = AddSet("Auto"), bank As String = LedgerTests.NewItem("AccBank", "BankKey", "BankC")
+        Exec("Insert Into AccAccRecord(PassID,UserID,UserTitle,AccDay,BoxKey,BankKey,mType,eMoney) Values(@p0,'1','Amy',@p1,@p2,@p3,'s',10.25)", Settings.LoginUser.PassID, Today.ToShortDateString, box, bank)
+        Settings.UserSoftSettings.AutoAnalyse = 1
+        Using a As New AccBoxAnalyse With {.AccBoxKey = box}
+            TestEnv.Answering("", Sub() a.Show())
+            Assert.Equal(10.25, a.Chart1.Series("daySpline").Points.Sum(Function(p) p.YValues(0)))
+        End Using
+        Using b As New AccBankAnalyse
+            TestEnv.Answering("", Sub() b.Show())
+            Assert.Equal("BankC(10.25)", Labels(b.Chart1.Series("daySpline")))
+        End Using
+        Settings.UserSoftSettings.AutoAnalyse = 0
+    End Sub
+
+    <Fact>
+    Public Sub SetPickerWithNoSetsOffersTheAddWindowOnce()
+        LogIn()
+        Dim offered As Integer = 0
+        Using slt As New AccBoxSlt
+            TestEnv.Ticking(50, Sub(t)
+                                    For Each f As Form In Application.OpenForms
+                                        If TypeOf f Is AccBoxAdd Then
+                                            offered += 1
+                                            ' A second offer would come again forever: a set ends it.
+                                            If offered > 1 Then LedgerTests.NewItem("AccBox", "BoxKey")
+                                            f.Close()
+                                            Exit For
+                                        End If
+                                    Next
+                                End Sub, Sub() slt.loadListView())
+        End Using
+        Assert.Equal(1, offered)
+    End Sub
 End Class

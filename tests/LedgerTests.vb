@@ -16,9 +16,9 @@ Public Class LedgerTests
     End Function
 
     ''' <summary>Fills the entry form as a user does and saves it as its 保存 button does; returns the message boxes seen.</summary>
-    Friend Shared Function SaveEntry(ByVal box As String, ByVal type As String, ByVal money As String, ByVal title As String, Optional ByVal user As String = "", Optional ByVal bank As String = "", Optional ByVal day As Date = Nothing, Optional ByVal memoIds As String = "") As List(Of String)
+    Friend Shared Function SaveEntry(ByVal box As String, ByVal type As String, ByVal money As String, ByVal title As String, Optional ByVal user As String = "", Optional ByVal bank As String = "", Optional ByVal day As Date = Nothing, Optional ByVal memoIds As String = "", Optional ByVal red As Boolean = False) As List(Of String)
         Using f As New AccAccRowAdd With {.AccBoxKey = box, .AccAccRowType = type, .memoIdArr = memoIds}
-            f.txtUserID.Tag = user : f.txtMoney.Text = money : f.txtTitle.Text = title
+            f.txtUserID.Tag = user : f.txtMoney.Text = money : f.txtTitle.Text = title : f.RadioAccRed.Checked = red
             If day <> Nothing Then f.txtAccDay.Value = day
             If bank <> "" Then f.txtBankKey.Items.Add(New GwItem("bank", bank, "", "", "")) : f.txtBankKey.SelectedIndex = 0
             Return TestEnv.Answering("", Sub() f.SaveAccRowData())
@@ -46,8 +46,32 @@ Public Class LedgerTests
         Dim noMoney = SaveEntry(box, "z", "", "lunch"), noTitle = SaveEntry(box, "z", "12", " ")
         Dim hint As String = SysLanguageNet.GetLanguageData("t", "/Root/sFrm/AccRow/Msg/Form.Err.1")
         Assert.Equal(hint, noMoney.Single().Split("|"c)(0))
+        Assert.Equal(hint, SaveEntry(box, "z", "", "refund", red:=True).Single().Split("|"c)(0))
         Assert.Equal(hint, noTitle.Single().Split("|"c)(0))
         Assert.Equal(0, CInt(Exec("Select count(*) From AccAccRecord Where BoxKey=@p0", box)))
+    End Sub
+
+    <Fact>
+    Public Sub RedReversedExpenseListsTurnedOverUnderTheExpenseMinusSetting()
+        LogIn()
+        Dim box As String = NewItem("AccBox", "BoxKey")
+        SaveEntry(box, "z", "12.5", "refund", red:=True)
+        Settings.UserSoftSettings.AccRowZMinus = 1
+        Using f As New AccAccRecord
+            Dim rows As DataTable = f.LoadDataTable("", "", " AccAccRecord.BoxKey='" & box & "'", 0, 10, 1)
+            Assert.Equal("12.5", CStr(rows.Rows.Cast(Of DataRow).Single()("AccEMoney")))
+        End Using
+        Settings.UserSoftSettings.AccRowZMinus = 0
+    End Sub
+
+    <Fact>
+    Public Sub FailedBatchLeavesNothingAndTheNextBatchRuns()
+        LogIn()
+        Dim box As String = NewItem("AccBox", "BoxKey", "batch")
+        Assert.ThrowsAny(Of Exception)(Sub() ConnMod.BatchSql("Update AccBox Set Title='changed' Where BoxKey='" & box & "'; Insert Into NoSuchTable Values(1);"))
+        Assert.Equal("batch", CStr(Exec("Select Title From AccBox Where BoxKey=@p0", box)))
+        ConnMod.BatchSql("Update AccBox Set Title='changed' Where BoxKey='" & box & "';")
+        Assert.Equal("changed", CStr(Exec("Select Title From AccBox Where BoxKey=@p0", box)))
     End Sub
 
     <Fact>
