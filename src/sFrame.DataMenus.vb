@@ -57,7 +57,7 @@ Partial Public Class sFrame
 
 #Region " - - - - 状态栏 - - - - "
 
-    Private Sub ToolStripStatusLabel2_Click(sender As Object, e As EventArgs) Handles ToolStripStatusWaring.Click
+    Private Sub ToolStripStatusWaring_Click(sender As Object, e As EventArgs) Handles ToolStripStatusWaring.Click
         AccWaringBin("UserAcc")
     End Sub
 
