@@ -558,6 +558,7 @@ Public Class UserManage
 
         Dim QS As String = ""
         If SysPublic.IsBlank(sType) = False And SysPublic.IsBlank(sKey) = False Then
+            Dim match As String = IIf(Me.txtIsPrecise.Checked, " = '" & sKey & "'", " like '%" & sKey & "%'")
             Select Case LCase(sType)
                 '加密字段
                 Case "stips", "idcardname", "usermail", "usermobile", "usertel", "userfax", "userqq", "userwangwang", "address", "remark"
@@ -566,10 +567,10 @@ Public Class UserManage
                         QS = " IsSSE=1 And " & sType & " = '" & SysSecret.EnStrKey(256, 256, Settings.LoginUser.sseKey, sKey) & "'" '加密 精确匹配
                         Me.txtIsPrecise.Checked = True '强制精确匹配加密搜索,不然搜索不出来
                     Else
-                        QS = " IsSSE=0 And " & sType & IIf(Me.txtIsPrecise.Checked, " = '" & sKey & "'", " like '%" & sKey & "%'")
+                        QS = " IsSSE=0 And " & sType & match
                     End If
                 Case Else
-                    QS = sType & IIf(Me.txtIsPrecise.Checked, " = '" & sKey & "'", " like '%" & sKey & "%'")
+                    QS = sType & match
             End Select
         End If
 

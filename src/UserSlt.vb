@@ -24,6 +24,7 @@ Public Class UserSlt
         strWhere = ""
         If SysPublic.IsBlank(SchType) = False And SysPublic.IsBlank(KeyWords) = False Then
             '拼接字符串
+            Dim match As String = IIf(txtIsPrecise.Checked, " = '" & KeyWords & "'", " like '%" & KeyWords & "%'")
             Select Case LCase(SchType)
                 Case "stips", "idcardname", "usermail", "usermobile", "usertel", "userfax", "userqq", "userwangwang", "address", "remark"
                     If txtIsEncrypt.Checked = True Then
@@ -33,10 +34,10 @@ Public Class UserSlt
                         strWhere = " IsSSE=1 And " & SchType & " = '" & SysSecret.EnStrKey(256, 256, LoginUser.sseKey, KeyWords) & "'"
                         txtIsPrecise.Checked = True
                     Else
-                        strWhere = " IsSSE=0 And " & SchType & IIf(txtIsPrecise.Checked, " = '" & KeyWords & "'", " like '%" & KeyWords & "%'")
+                        strWhere = " IsSSE=0 And " & SchType & match
                     End If
                 Case Else
-                    strWhere = SchType & IIf(txtIsPrecise.Checked, " = '" & KeyWords & "'", " like '%" & KeyWords & "%'")
+                    strWhere = SchType & match
             End Select
         End If
         UserManage.loadListView(ListView1, strWhere, SysPublic.BitValue(txtPage.Text) - 1, SysPublic.BitTrueValue(txtPageSize.Text), 0)
