@@ -94,9 +94,9 @@ Public Class AccWaring
                     LsiListItem.SubItems(.Columns.IndexOfKey("HeaderUserID")).Text = LsiValue2
 
                     LsiListItem.SubItems(.Columns.IndexOfKey("HeadersMoney")).Text = LsiValue3
-                    ' When AccRowZMinus is 1, the value is negated before CDbl, so a zMoney
-                    ' of 30 shows as -30.
-                    LsiListItem.SubItems(.Columns.IndexOfKey("HeaderzMoney")).Text = CDbl(IIf(UserSoftSettings.AccRowZMinus = 1, -LsiValue4, LsiValue4))
+                    ' When AccRowZMinus is 1, the sign is turned over, so a zMoney of 30 shows
+                    ' as -30.
+                    LsiListItem.SubItems(.Columns.IndexOfKey("HeaderzMoney")).Text = IIf(UserSoftSettings.AccRowZMinus = 1, -1, 1) * LsiValue4
 
                     ' The earlier amount is derived: ysMoney 500 and sMoney 120 show 380. The next
                     ' line does the same with yzMoney and zMoney.
