@@ -327,7 +327,7 @@ Module ConnMod
         Return Dir & "\" & dbName
 
 Bye:
-        Conn = Nothing
+        Conn = New ADODB.Connection
         Exit Function
 Hell:
         Select Case UserSoftSettings.MsgErrDescription

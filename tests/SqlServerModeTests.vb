@@ -90,6 +90,19 @@ Public Class SqlServerModeTests
     End Sub
 
     <Fact>
+    Public Sub AFailedOpenLeavesAConnectionThatTheNextSaveOpens()
+        OnServer(Sub()
+                     Dim box As String = NewBox("before"), result As String = ""
+                     Settings.SoftDataBase.DBIP = "nohost"
+                     Assert.Single(TestEnv.Answering("", Sub() result = ConnMod.ConnOpen(1)))
+                     Assert.Equal("err", result)
+                     Settings.SoftDataBase.DBIP = "127.0.0.1"
+                     Assert.Equal(1, ConnMod.PostRsRows("Update AccBox Set Title='after' Where BoxKey='" & box & "'"))
+                     Assert.Equal("after", Srv("Select Title From AccBox Where BoxKey=@p0", box))
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub RegisterThenLogInReadsTheUserFromTheServer()
         OnServer(Sub()
                      Dim name As String = "srv" & New Random().Next(100000, 999999)
